@@ -1,0 +1,6 @@
+Imports System.Windows
+
+Partial Public Class Application
+    Inherits System.Windows.Application
+
+End Class

@@ -1,0 +1,7 @@
+''' <summary>
+''' Pairs a catalogue file with the address it is downloaded from.
+''' </summary>
+Public Class CatalogoMega
+    Public Archivo As String
+    Public URL As String
+End Class

@@ -1,0 +1,6 @@
+''' <summary>
+''' Called on implementers after the application theme changes.
+''' </summary>
+Public Interface IThemeChangeListener
+    Sub OnThemeChange()
+End Interface

@@ -1,0 +1,7 @@
+Public Class TraceLogger
+    Inherits DebugLogger
+
+    Public Overrides Sub SaveTraceLog(mensaje As String)
+        SaveDebugLog(mensaje)
+    End Sub
+End Class
