@@ -24,13 +24,13 @@ Class AcercaDePage
             txtFwk.Text = "(" & RuntimeInformation.FrameworkDescription & ")"
             txtVersion.Text = ""
 
-            txtProviders.Text = Language.acerca_de_proveedores_1 & vbCrLf
+            txtProviders.Text = Languages.Language.acerca_de_proveedores_1 & vbCrLf
             For Each provider In PROVIDERS
                 txtProviders.Text += vbTab & provider.GetUrl & vbCrLf
             Next
-            txtProviders.Text += vbCrLf & Language.acerca_de_proveedores_2
+            txtProviders.Text += vbCrLf & Languages.Language.acerca_de_proveedores_2
 
-            txtContacto.Text = Language.acerca_de_contacto
+            txtContacto.Text = Languages.Language.acerca_de_contacto
 
             ' The update check runs off the UI thread so the page stays responsive. Each show
             ' starts a fresh check.
@@ -55,11 +55,11 @@ Class AcercaDePage
                                      ' Nothing means no newer release, so only the changes button
                                      ' is offered.
                                      If versionNueva Is Nothing Then
-                                         txtVersion.Text = Language.acerca_de_no_actualizaciones
+                                         txtVersion.Text = Languages.Language.acerca_de_no_actualizaciones
                                          btnDescargar.Visibility = Visibility.Hidden
                                          btnDetalles.Visibility = Visibility.Visible
                                      Else
-                                         txtVersion.Text = Language.acerca_de_actualizaciones & ": v" & versionNueva.Version
+                                         txtVersion.Text = Languages.Language.acerca_de_actualizaciones & ": v" & versionNueva.Version
                                          btnDescargar.Visibility = Visibility.Visible
                                          btnDetalles.Visibility = Visibility.Hidden
                                      End If

@@ -34,14 +34,14 @@ Class ActualizacionPage
                 Instance.btnDescargar.Visibility = Visibility.Visible
                 Instance.lblProgreso.Visibility = Visibility.Hidden
 
-                Dim texto = Language.actualizar_nueva
+                Dim texto = Languages.Language.actualizar_nueva
                 ' A mandatory update turns the close button into exit, which ends the process in
                 ' btnCerrar_Click.
                 If versionNueva.DebeActualizar Then
-                    texto += " " & Language.actualizar_obligatorio
-                    Instance.btnCerrar.Content = Language.actualizar_salir
+                    texto += " " & Languages.Language.actualizar_obligatorio
+                    Instance.btnCerrar.Content = Languages.Language.actualizar_salir
                 Else
-                    Instance.btnCerrar.Content = Language.actualizar_cerrar
+                    Instance.btnCerrar.Content = Languages.Language.actualizar_cerrar
                 End If
 
                 ResfrescarEstado(texto)
@@ -72,7 +72,7 @@ Class ActualizacionPage
             ' On failure the user is left with the manual download link and an error message.
             WebStatsManager.EnviarError("UPD1 - ", ex)
             MostrarBotonDescargaManual()
-            ResfrescarEstado(Language.actualizar_error)
+            ResfrescarEstado(Languages.Language.actualizar_error)
         End Try
     End Sub
 

@@ -169,7 +169,7 @@ Public Class CategoriasPage : Implements CategoriaSeleccionadaListener
     End Sub
 
     Private Sub btnAyuda_Loaded(sender As Object, e As RoutedEventArgs) Handles btnAyuda.InnerButtonClick
-        Funciones.ShowHelp(Language.categorias_title, Language.categorias_ayuda)
+        Funciones.ShowHelp(Languages.Language.categorias_title, Languages.Language.categorias_ayuda)
     End Sub
 
 End Class

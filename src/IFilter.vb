@@ -14,6 +14,12 @@ Imports SixLabors.ImageSharp.Processing.Processors.Dithering
 ''' Base for image filters: a processing action plus a file-name suffix marking filtered copies.
 ''' </summary>
 Public MustInherit Class IFilter
+	Protected nivel As NivelFiltro
+
+	Public Overridable Function GetNiveles() As List(Of NivelFiltro)
+		Return Nothing
+	End Function
+
 	Friend MustOverride Function GetFilterAction() As Action(Of IImageProcessingContext)
 	Protected MustOverride Function GetSufijoFiltro() As String
 

@@ -2,7 +2,7 @@
 ''' Serializable with a parameterless constructor so the next trigger time can be stored.
 ''' </summary>
 <Serializable()>
-Public Class ProximoDisparo
+Partial Public Class ProximoDisparo
     Public Property Fecha As Date
 
     Public Sub New()

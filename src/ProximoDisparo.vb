@@ -1,7 +1,7 @@
 ''' <summary>
 ''' Seconds until the next trigger, along with its display text.
 ''' </summary>
-Public Class ProximoDisparo
+Partial Public Class ProximoDisparo
 	Public Segundos As Long
 	Public Texto As String
 End Class

@@ -52,7 +52,7 @@ Friend Module ScreenManager
             If hWnd <> 0 And hWnd <> DesktopHandle And hWnd <> ShellHandle Then
                 Dim appBounds As RECT
                 GetWindowRect(hWnd, appBounds)
-                Dim bounds As System.Drawing.Size = ElsaZo.ScreenSize.GetScreenSize
+                Dim bounds As System.Drawing.Size = DevWilson.ScreenSize.GetScreenSize
                 ' Only width and height are compared, not position. Any foreground window exactly
                 ' the screen's size counts.
                 If appBounds.Bottom - appBounds.Top = bounds.Height And appBounds.Right - appBounds.Left = bounds.Width Then

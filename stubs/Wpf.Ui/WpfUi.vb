@@ -1,0 +1,96 @@
+' Stand-in for the Wpf.Ui (WPF UI) library, which NuGet does not serve here: only the window,
+' title bar, icon and theme members that BririLio calls, as plain WPF.
+Imports System.Windows
+Imports System.Windows.Controls
+Imports System.Windows.Markup
+Imports System.Windows.Media
+
+<Assembly: XmlnsDefinition("http://schemas.lepo.co/wpfui/2022/xaml", "Wpf.Ui.Controls")>
+
+Namespace Wpf.Ui.Controls
+    Public Class UiWindow
+        Inherits Window
+
+        Public Property ExtendsContentIntoTitleBar As Boolean
+    End Class
+
+    ''' <summary>
+    ''' A bar that shows the title of its window, or its own Title when set.
+    ''' </summary>
+    Public Class TitleBar
+        Inherits TextBlock
+
+        Public Property Title As String
+            Get
+                Return Text
+            End Get
+            Set(value As String)
+                Text = value
+            End Set
+        End Property
+
+        Protected Overrides Sub OnInitialized(e As EventArgs)
+            MyBase.OnInitialized(e)
+            Padding = New Thickness(8, 4, 8, 4)
+            Dim w = Window.GetWindow(Me)
+            If w IsNot Nothing AndAlso String.IsNullOrEmpty(Text) Then SetBinding(TextProperty, New Data.Binding("Title") With {.Source = w})
+        End Sub
+    End Class
+
+    ''' <summary>
+    ''' Shows its symbol as a glyph.
+    ''' </summary>
+    Public Class SymbolIcon
+        Inherits TextBlock
+
+        Private _symbol As Common.SymbolRegular
+
+        Public Property Symbol As Common.SymbolRegular
+            Get
+                Return _symbol
+            End Get
+            Set(value As Common.SymbolRegular)
+                _symbol = value
+                Text = If(value = Common.SymbolRegular.CaretDown16, "▾", "▸")
+            End Set
+        End Property
+    End Class
+End Namespace
+
+Namespace Wpf.Ui.Common
+    Public Enum SymbolRegular
+        CaretRight16
+        CaretDown16
+    End Enum
+End Namespace
+
+Namespace Wpf.Ui.Appearance
+    Public Enum ThemeType
+        Unknown
+        Dark
+        Light
+    End Enum
+
+    Public Enum BackgroundType
+        None
+        Mica
+    End Enum
+
+    Public Module Theme
+        Private _actual As ThemeType = ThemeType.Unknown
+
+        ''' <summary>
+        ''' Records the theme and sets the application's text brush for it.
+        ''' </summary>
+        Public Sub Apply(tema As ThemeType, fondo As BackgroundType, actualizarAcento As Boolean, forzar As Boolean)
+            _actual = tema
+            If Application.Current IsNot Nothing Then
+                Application.Current.Resources("TextFillColorPrimaryBrush") = New SolidColorBrush(If(tema = ThemeType.Dark, Colors.White, Colors.Black))
+            End If
+        End Sub
+
+        Public Function GetAppTheme() As ThemeType
+            Return _actual
+        End Function
+    End Module
+End Namespace
