@@ -57,6 +57,9 @@ Public Module Funciones
     End Function
     Public Sub OpenURLInBrowser(url As String)
     End Sub
+    Public DEBUG_CONFIG As New DebugConfig
+    Public Sub CargarConfiguracion()
+    End Sub
 End Module
 
 Public Class Configuracion
@@ -74,26 +77,8 @@ Public Class Configuracion
     Public SyncId As Integer
     Public UsuarioUUID, Usuario, CarpetaAlmacenamiento As String
     Public ActualizarAutomaticamente As Boolean
+    Public UltimaVersion As String
 End Class
-
-Public Module FuncionesHttp
-    Public Function DoGet(Of T)(url As String) As T
-        Throw New NotImplementedException
-    End Function
-    Public Function DoPost(Of R, T)(obj As T, url As String) As R
-        Throw New NotImplementedException
-    End Function
-    Public Function DoPost(datos As Byte(), url As String) As String
-        Throw New NotImplementedException
-    End Function
-End Module
-
-Public Module UrlsManager
-    Public WEB_URL, LISTAS_URL, SYNC_URL, SYNC_INFO_URL, ME_GUSTA_URL, CAMBIOS_CORE_URL, DESHABILITADOS_URL As String
-    Public Function ObtenerURLLocalizada(url As String) As String
-        Throw New NotImplementedException
-    End Function
-End Module
 
 Public Module DBManager
     Public Sub InsertarFondo(tabla As String, wall As Wallpaper)
@@ -103,6 +88,8 @@ Public Module DBManager
     Public Sub EliminarFondosDeLista(lista As MiLista, walls As List(Of Wallpaper))
     End Sub
     Public Sub InsertarFondosEnLista(lista As MiLista, walls As List(Of Wallpaper))
+    End Sub
+    Public Sub CargarTablas()
     End Sub
 End Module
 
