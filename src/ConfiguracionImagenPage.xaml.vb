@@ -85,7 +85,7 @@ Public Class ConfiguracionImagenPage
 
     Private Sub btnGuardar_Click(sender As Object, e As RoutedEventArgs) Handles btnGuardar.InnerButtonClick
         CONFIG.EscaladoInterno = chkEscaladoInterno.IsChecked
-        ' The slider snaps to whole ticks from 0 to 23, so its value is used directly as the
+        ' The slider snaps to whole ticks from 0 to 4, so its value is used directly as the
         ' option Id.
         CONFIG.ProporcionPermitida = OpcionProporcionEnum.GetById(sliderProporcion.Value)
         CONFIG.PermitirResolucionesMenores = chkPermitirResolucionesMenores.IsChecked
