@@ -1272,5 +1272,17 @@ Namespace Languages
                 Return ResourceManager.GetString("tooltip_nueva_version_titulo", resourceCulture)
             End Get
         End Property
+        
+        Public Shared ReadOnly Property hot_aviso_texto() As String
+            Get
+                Return ResourceManager.GetString("hot_aviso_texto", resourceCulture)
+            End Get
+        End Property
+        
+        Public Shared ReadOnly Property hot_aviso_titulo() As String
+            Get
+                Return ResourceManager.GetString("hot_aviso_titulo", resourceCulture)
+            End Get
+        End Property
     End Class
 End Namespace
