@@ -83,6 +83,7 @@ Public Module Funciones
 
     Public Sub ShowHelp(titulo As String, texto As String)
         Dim dialogo As New DialogUI
+        dialogo.Owner = System.Windows.Application.Current.MainWindow
         dialogo.SetTitulo(titulo)
         dialogo.SetTexto(texto)
         dialogo.SetButtonAceptarMensaje(Languages.Language.ayuda_ok)

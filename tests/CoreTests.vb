@@ -68,7 +68,7 @@ Public Class CoreTests
     Public Sub QuitarDeHistorialBorraSoloArchivosQueNadieGuarda()
         Preparar()
         Dim suelto = Fondo("suelto.jpg"), favorito = Fondo("favorito.jpg"), enLista = Fondo("enlista.jpg")
-        Dim archivos = {"suelto.jpg", "suelto_contraste1.jpg", "favorito.jpg", "favorito_contraste1.jpg", "enlista.jpg"}
+        Dim archivos = {"suelto.jpg", "suelto_blue.jpg", "favorito.jpg", "favorito_blue.jpg", "enlista.jpg"}
         For Each a In archivos
             IO.File.WriteAllText(IO.Path.Combine(CARPETA_FONDOS, a), "x")
         Next
@@ -88,9 +88,9 @@ Public Class CoreTests
 
         Assert.Empty(HistorialManager.GetHistorial())
         Assert.False(IO.File.Exists(suelto.LocalUrl))
-        Assert.False(IO.File.Exists(IO.Path.Combine(CARPETA_FONDOS, "suelto_contraste1.jpg")))
+        Assert.False(IO.File.Exists(IO.Path.Combine(CARPETA_FONDOS, "suelto_blue.jpg")))
         Assert.True(IO.File.Exists(favorito.LocalUrl))
-        Assert.True(IO.File.Exists(IO.Path.Combine(CARPETA_FONDOS, "favorito_contraste1.jpg")))
+        Assert.True(IO.File.Exists(IO.Path.Combine(CARPETA_FONDOS, "favorito_blue.jpg")))
         Assert.True(IO.File.Exists(enLista.LocalUrl))
         AssertTablasIgualesAMemoria()
     End Sub
