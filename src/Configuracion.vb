@@ -17,7 +17,7 @@ Public Class Configuracion
     Public Tema As String = TemaEnum.Sistema.Id
     Public SyncId As Integer
     Public UsuarioUUID As String = Guid.NewGuid().ToString()
-    Public Usuario As String = Environment.UserName
+    Public Usuario As String
     Public CarpetaAlmacenamiento As String = CONFIG_DIR & "Fondos"
     Public ActualizarAutomaticamente As Boolean
     ''' <summary>
