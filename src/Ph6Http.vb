@@ -12,7 +12,7 @@ Public Module FuncionesHttp
 End Module
 
 Public Module UrlsManager
-    Public WEB_URL, LISTAS_URL, SYNC_URL, SYNC_INFO_URL, ME_GUSTA_URL, CAMBIOS_CORE_URL, DESHABILITADOS_URL As String
+    Public WEB_URL, LISTAS_URL, SYNC_URL, SYNC_INFO_URL, ME_GUSTA_URL, CAMBIOS_CORE_URL, DESHABILITADOS_URL, ACTUALIZACIONES_URL, DESCARGAS_URL, ENCUESTA_URL, ERRORES_URL As String
     Public Function ObtenerURLLocalizada(url As String) As String
         Throw New NotImplementedException
     End Function
