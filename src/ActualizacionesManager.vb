@@ -6,14 +6,19 @@ Imports System.Net.Http
 Public Module ActualizacionesManager
 
     ''' <summary>
-    ''' The service's newest version, or Nothing when it is not later than the running one.
+    ''' The service's newest version, or Nothing when it is not later than the running one or the
+    ''' service can't be asked (AcercaDePage calls this on a thread of its own, with no Try).
     ''' </summary>
     Public Function ComprobarActualizaciones() As VersionAC
-        Dim version As VersionAC = FuncionesHttp.DoGet(Of VersionAC)(UrlsManager.ACTUALIZACIONES_URL)
-        Dim versionActual As String = GetType(ActualizacionesManager).Assembly.GetName().Version.ToString()
-        If EsVersionMayor(VersionAArray(version.Version), VersionAArray(versionActual)) Then
-            Return version
-        End If
+        Try
+            Dim version As VersionAC = FuncionesHttp.DoGet(Of VersionAC)(UrlsManager.ACTUALIZACIONES_URL)
+            Dim versionActual As String = GetType(ActualizacionesManager).Assembly.GetName().Version.ToString()
+            If EsVersionMayor(VersionAArray(version.Version), VersionAArray(versionActual)) Then
+                Return version
+            End If
+        Catch ex As Exception
+            LOGGER.SaveLog("No se pudo comprobar si hay actualizaciones", ex)
+        End Try
         Return Nothing
     End Function
 
