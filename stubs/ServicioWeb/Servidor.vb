@@ -206,13 +206,12 @@ Public Class Servidor
     End Function
 
     ''' <summary>
-    ''' descargas/version.json with VersionArray and, when its installer is there, that file's MD5
-    ''' for both builds (one installer serves both).
+    ''' descargas/version.json with, when its installer is there, that file's MD5 for both builds
+    ''' (one installer serves both).
     ''' </summary>
     Private Shared Function UltimaVersion() As JsonNode
         Dim version As JsonNode = Leer(Path.Combine("descargas", "version.json"))
         If version Is Nothing Then Return Nothing
-        version("VersionArray") = New JsonArray(Cadena(version("Version")).Split("."c).Select(Function(p) JsonValue.Create(Integer.Parse(p))).ToArray())
         Dim instalador As String = Path.Combine(Carpeta, "descargas", Path.GetFileName(Cadena(version("FileName"))))
         If File.Exists(instalador) Then
             Dim md5 As String = Convert.ToHexStringLower(System.Security.Cryptography.MD5.HashData(File.ReadAllBytes(instalador)))
