@@ -74,7 +74,8 @@ Public Class ServicioWebTests
             Threading.Thread.Sleep(50)
             Try
                 registros = JsonNode.Parse(File.ReadAllText(Path.Combine(Servicio.Carpeta, "megusta.json"))).AsArray()
-            Catch ex As IOException
+            Catch ex As Exception
+                ' Read while the stand-in was writing it: read again.
             End Try
         Loop
         Dim md5 As String = HashManager.GetStringMD5("WallpaperStock_6_http://r/b.jpg")
