@@ -54,10 +54,12 @@ Public Class Servidor
                 cuerpo = Procesar(ctx.Request, tipo)
                 If cuerpo Is Nothing Then
                     ctx.Response.StatusCode = 404
+                    tipo = "text/plain; charset=utf-8"
                     cuerpo = Encoding.UTF8.GetBytes("No encontrado")
                 End If
             Catch ex As Exception
                 ctx.Response.StatusCode = 500
+                tipo = "text/plain; charset=utf-8"
                 cuerpo = Encoding.UTF8.GetBytes(ex.Message)
             End Try
             ctx.Response.ContentType = tipo
