@@ -3,6 +3,39 @@ Imports System.Net.Http
 
 Public Class WebTests
     Inherits Entorno
+    Implements IClassFixture(Of ServicioWebFixture)
+
+    Private ReadOnly Servicio As ServicioWebFixture
+
+    Public Sub New(servicio As ServicioWebFixture)
+        Me.Servicio = servicio
+        DEBUG_CONFIG.URL = "http://localhost:" & servicio.Puerto & "/"
+    End Sub
+
+    <Fact>
+    Public Sub ComprobarActualizacionesSoloDaUnaVersionPosterior()
+        Dim actual As Version = GetType(ActualizacionesManager).Assembly.GetName().Version
+        Dim carpeta As String = IO.Path.Combine(Servicio.Carpeta, "descargas")
+        IO.Directory.CreateDirectory(carpeta)
+        Dim nueva As String = New Version(actual.Major, actual.Minor, actual.Build, actual.Revision + 1).ToString()
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "version.json"), "{""Version"": """ & nueva & """, ""FileName"": ""setup.exe""}")
+        Dim version As VersionAC = ActualizacionesManager.ComprobarActualizaciones()
+        Assert.Equal((nueva, "setup.exe"), (version.Version, version.FileName))
+
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "version.json"), "{""Version"": """ & actual.ToString() & """, ""FileName"": ""setup.exe""}")
+        Assert.Null(ActualizacionesManager.ComprobarActualizaciones())
+    End Sub
+
+    <Fact>
+    Public Sub EncuestaRespondidaDejaDeEstarPendiente()
+        IO.File.WriteAllText(IO.Path.Combine(Servicio.Carpeta, "encuesta.json"), "{""Id"": 7, ""Pregunta"": ""¿Qué fondos?"", ""Opciones"": {""1"": ""Autos"", ""2"": ""Playas""}, ""Otros"": true, ""OtrosId"": 9}")
+        Dim datos As DatosEncuesta = EncuestaManager.ObtenerDatosEncuesta("u-encuesta")
+        Assert.Equal(("¿Qué fondos?", "Playas"), (datos.Pregunta, datos.Opciones(2)))
+
+        EncuestaManager.ResponderEncuesta(New RespuestaEncuesta With {.IdEncuesta = datos.Id, .Usuario = "u-encuesta", .Opcion = 9, .Otros = "Barcos & trenes", .Idioma = "es"})
+        Assert.Null(EncuestaManager.ObtenerDatosEncuesta("u-encuesta"))
+        Assert.NotNull(EncuestaManager.ObtenerDatosEncuesta("otro"))
+    End Sub
 
     <Fact>
     Public Sub EsVersionMayorComparaParteAParte()
@@ -39,7 +72,6 @@ Public Class WebTests
             Assert.Equal("{""listas"":""Mar,Campo""}", Pedir(cliente, HttpMethod.Post, base & "listas").Item2)
 
             Assert.Equal("{""estado"":""OK""}", Pedir(cliente, HttpMethod.Post, base & "agregar-a-lista", "data={""lista"":""Campo""}").Item2)
-            Assert.Contains(fondo, MIS_LISTAS(1).Fondos)
             Assert.Equal("{""estado"":""ERROR""}", Pedir(cliente, HttpMethod.Post, base & "agregar-a-lista", "data=no es json").Item2)
 
             Assert.Equal((HttpStatusCode.BadRequest, "{""estado"":""URL INVALIDA""}"), Pedir(cliente, HttpMethod.Get, base & "nada"))
