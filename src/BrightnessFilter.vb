@@ -1,0 +1,33 @@
+Imports SixLabors.ImageSharp.Processing
+Imports BririLio.Languages
+
+Public Class BrightnessFilter
+    Inherits IFilter
+
+    Sub New()
+        MyBase.New()
+        ' Starts at level 1 so the suffix and the action never see an unset level.
+        nivel = GetNiveles()(0)
+    End Sub
+
+    Protected Overrides Function GetSufijoFiltro() As String
+        Return "_brightness_n" & nivel.Id
+    End Function
+
+    ''' <summary>
+    ''' Night mode: Valor is the brightness factor (1 leaves the image as it is), lower at each level.
+    ''' </summary>
+    Public Overrides Function GetNiveles() As List(Of NivelFiltro)
+        Return New List(Of NivelFiltro)() From {
+            New NivelFiltro(Language.config_filtro_nivel & " 1", 1, 0.9F),
+            New NivelFiltro(Language.config_filtro_nivel & " 2", 2, 0.8F),
+            New NivelFiltro(Language.config_filtro_nivel & " 3", 3, 0.7F)
+        }
+    End Function
+
+    Friend Overrides Function GetFilterAction() As Action(Of IImageProcessingContext)
+        Return Sub(ctx)
+                   ctx.Brightness(nivel.Valor)
+               End Sub
+    End Function
+End Class
