@@ -1,3 +1,4 @@
+Imports System.Runtime.InteropServices
 Imports Microsoft.Win32
 
 ''' <summary>
@@ -11,7 +12,10 @@ Public Module WallpaperManager
     Private Const SPI_SETDESKWALLPAPER As Integer = 20
     Private Const SPIF_UPDATEINIFILE As Integer = 1
     Private Const SPIF_SENDWININICHANGE As Integer = 2
-    Private Declare Unicode Function SystemParametersInfo Lib "user32" Alias "SystemParametersInfoW" (uAction As Integer, uParam As Integer, lpvParam As String, fuWinIni As Integer) As Integer
+
+    <DllImport("user32.dll", CharSet:=CharSet.Unicode)>
+    Private Function SystemParametersInfo(uAction As Integer, uParam As Integer, lpvParam As String, fuWinIni As Integer) As Integer
+    End Function
 
     Public Sub AgregarHandler(handler As WallChangeHandler)
         HANDLERS.Add(handler)
