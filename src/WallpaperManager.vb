@@ -7,6 +7,9 @@ Imports Microsoft.Win32
 ''' </summary>
 Public Module WallpaperManager
 
+    ''' <summary>
+    ''' Walked over a copy: a page may register while a change runs.
+    ''' </summary>
     Private ReadOnly HANDLERS As New List(Of WallChangeHandler)
 
     Private Const SPI_SETDESKWALLPAPER As Integer = 20
@@ -25,7 +28,7 @@ Public Module WallpaperManager
     ''' Tells the handlers how far the download of the new wallpaper has gone.
     ''' </summary>
     Friend Sub NotificarDescarga(progreso As Long, total As Long)
-        For Each h In HANDLERS
+        For Each h In HANDLERS.ToList
             h.OnWallDownloading(progreso, total)
         Next
     End Sub
@@ -51,7 +54,7 @@ Public Module WallpaperManager
     Private Sub RealizarCambio(cat As Categoria)
         Dim fondo As Wallpaper = Nothing
         Dim resultado As Integer = CambioFondoResult.NO_ESTABLECIDO
-        For Each h In HANDLERS
+        For Each h In HANDLERS.ToList
             h.OnInitWallChange()
         Next
         Try
@@ -74,7 +77,7 @@ Public Module WallpaperManager
             resultado = CambioFondoResult.NO_ESTABLECIDO
             LOGGER.SaveLog("No se pudo cambiar el fondo", ex)
         End Try
-        For Each h In HANDLERS
+        For Each h In HANDLERS.ToList
             h.OnEndWallChange(fondo, resultado)
         Next
     End Sub
