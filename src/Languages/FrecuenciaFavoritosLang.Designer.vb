@@ -1,0 +1,87 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace Languages
+'''<summary>
+'''  A strongly-typed resource class, for looking up localized strings, etc.
+'''</summary>
+<Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Resources.Tools.StronglyTypedResourceBuilder", "16.0.0.0"),  _
+ Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+ Global.System.Runtime.CompilerServices.CompilerGeneratedAttribute()>  _
+Public Class FrecuenciaFavoritosLang
+    
+    Private Shared resourceMan As Global.System.Resources.ResourceManager
+    
+    Private Shared resourceCulture As Global.System.Globalization.CultureInfo
+    
+    <Global.System.Diagnostics.CodeAnalysis.SuppressMessageAttribute("Microsoft.Performance", "CA1811:AvoidUncalledPrivateCode")>  _
+    Friend Sub New()
+        MyBase.New
+    End Sub
+    
+    '''<summary>
+    '''  Returns the cached ResourceManager instance used by this class.
+    '''</summary>
+    <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+    Public Shared ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+        Get
+            If Object.ReferenceEquals(resourceMan, Nothing) Then
+                Dim temp As Global.System.Resources.ResourceManager = New Global.System.Resources.ResourceManager("BririLio.FrecuenciaFavoritosLang", GetType(FrecuenciaFavoritosLang).Assembly)
+                resourceMan = temp
+            End If
+            Return resourceMan
+        End Get
+    End Property
+    
+    '''<summary>
+    '''  Overrides the current thread's CurrentUICulture property for all
+    '''  resource lookups using this strongly typed resource class.
+    '''</summary>
+    <Global.System.ComponentModel.EditorBrowsableAttribute(Global.System.ComponentModel.EditorBrowsableState.Advanced)>  _
+    Public Shared Property Culture() As Global.System.Globalization.CultureInfo
+        Get
+            Return resourceCulture
+        End Get
+        Set
+            resourceCulture = value
+        End Set
+    End Property
+    
+    Public Shared ReadOnly Property Ninguno() As String
+        Get
+            Return ResourceManager.GetString("Ninguno", resourceCulture)
+        End Get
+    End Property
+    
+    Public Shared ReadOnly Property Todos() As String
+        Get
+            Return ResourceManager.GetString("Todos", resourceCulture)
+        End Get
+    End Property
+    
+    Public Shared ReadOnly Property UnoCadaCinco() As String
+        Get
+            Return ResourceManager.GetString("UnoCadaCinco", resourceCulture)
+        End Get
+    End Property
+    
+    Public Shared ReadOnly Property UnoCadaDiez() As String
+        Get
+            Return ResourceManager.GetString("UnoCadaDiez", resourceCulture)
+        End Get
+    End Property
+    
+    Public Shared ReadOnly Property UnoCadaDos() As String
+        Get
+            Return ResourceManager.GetString("UnoCadaDos", resourceCulture)
+        End Get
+    End Property
+    
+    Public Shared ReadOnly Property UnoCadaVeinte() As String
+        Get
+            Return ResourceManager.GetString("UnoCadaVeinte", resourceCulture)
+        End Get
+    End Property
+End Class
+End Namespace
