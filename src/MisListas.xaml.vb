@@ -48,7 +48,22 @@ Public Class MisListas
                 panel.Children.Add(Item)
             Next
             PanelListas.Children.Add(panel)
+            If lista.EsMia Then
+                Dim btnCompartir As New Button With {.Content = Languages.Language.mis_listas_compartir, .Tag = lista, .HorizontalAlignment = HorizontalAlignment.Left, .Margin = New Thickness(5, 0, 5, 5)}
+                AddHandler btnCompartir.Click, AddressOf btnCompartir_Click
+                PanelListas.Children.Add(btnCompartir)
+            End If
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Publishes one of the user's own lists on the web, off the UI thread.
+    ''' </summary>
+    Private Sub btnCompartir_Click(sender As Object, e As RoutedEventArgs)
+        Dim boton As Button = sender
+        Dim lista As MiLista = boton.Tag
+        boton.IsEnabled = False
+        Call New Threading.Thread(Sub() WebListasManager.EnviarLista(lista)).Start()
     End Sub
 
     Private Sub LimpiarItems()
