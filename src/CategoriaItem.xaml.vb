@@ -45,11 +45,21 @@ Public Class CategoriaItem
             btnOpen.Visibility = Visibility.Hidden
         End If
 
+        AplicarColorTema()
+    End Sub
+
+    ''' <summary>
+    ''' Gives the expander arrow, and those of the child items, the colour of the current theme.
+    ''' </summary>
+    Friend Sub AplicarColorTema()
         If THEME_MANAGER.IsDarkEnabled() Then
             iconOpen.Foreground = New SolidColorBrush(Colors.White)
         Else
             iconOpen.Foreground = New SolidColorBrush(Colors.Black)
         End If
+        For Each item As CategoriaItem In stckHijas.Children
+            item.AplicarColorTema()
+        Next
     End Sub
 
     ''' <summary>

@@ -3,7 +3,7 @@ Imports System.Windows
 Imports System.Windows.Controls
 Imports System.Windows.Controls.Primitives
 Imports System.Windows.Input
-Public Class CategoriasPage : Implements CategoriaSeleccionadaListener
+Public Class CategoriasPage : Implements CategoriaSeleccionadaListener, IThemeChangeListener
 
 
     Dim provider As IProvider
@@ -14,6 +14,13 @@ Public Class CategoriasPage : Implements CategoriaSeleccionadaListener
     Private Sub CategoriasPage_Initialized(sender As Object, e As EventArgs) Handles Me.Initialized
         HayCambios = False
         PaginaEnum.CATEGORIAS.Control = Me
+        THEME_MANAGER.AddThemeChangedHandler(Me)
+    End Sub
+
+    Public Sub OnThemeChange() Implements IThemeChangeListener.OnThemeChange
+        For Each item As CategoriaItem In listCategorias.Items
+            item.AplicarColorTema()
+        Next
     End Sub
 
     Private Sub CategoriasPage_IsVisibleChanged(sender As Object, e As System.Windows.DependencyPropertyChangedEventArgs) Handles Me.IsVisibleChanged

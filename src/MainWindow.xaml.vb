@@ -55,6 +55,8 @@ Public Class MainWindow
     Public Shared Sub NavigateToInternal(pagina As PaginaEnum.Pagina)
         If pagina.Control Is Nothing Then
             pagina.Control = Activator.CreateInstance(pagina.Tipo)
+            ' A Frame hands no inherited value to its page, so the page takes the theme's text brush.
+            pagina.Control.SetResourceReference(Page.ForegroundProperty, "TextFillColorPrimaryBrush")
         End If
         Instance.framePaginas.Navigate(pagina.Control)
     End Sub
@@ -82,6 +84,13 @@ Public Class MainWindow
                               dlgHot.SetTexto(Languages.Language.hot_aviso_texto)
                               dlgHot.Show()
                           End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Once the window has a handle, the theme follows Windows' changes.
+    ''' </summary>
+    Private Sub MainWindow_SourceInitialized(sender As Object, e As EventArgs) Handles Me.SourceInitialized
+        THEME_MANAGER.EscucharMensajes(Me)
     End Sub
 
     Private Sub listPaginas_SelectionChanged(sender As Object, e As SelectionChangedEventArgs) Handles listPaginas.SelectionChanged

@@ -56,6 +56,24 @@ Public Class ThemeManager
         End If
     End Sub
 
+    ''' <summary>
+    ''' Follows Windows' theme while the window lives: CheckTheme runs on each of its theme and
+    ''' colour messages.
+    ''' </summary>
+    Friend Sub EscucharMensajes(ventana As Window)
+        hwnd = New WindowInteropHelper(ventana).Handle
+        hsource = HwndSource.FromHwnd(hwnd)
+        hsource.AddHook(AddressOf ProcesarMensaje)
+    End Sub
+
+    Private Function ProcesarMensaje(hwnd As IntPtr, msg As Integer, wParam As IntPtr, lParam As IntPtr, ByRef handled As Boolean) As IntPtr
+        If msg = WM_THEMECHANGED Or msg = WM_SYSCOLORCHANGE Or msg = WM_DWMCOLORIZATIONCOLORCHANGED Or
+            msg = WM_DWMCOMPOSITIONCHANGED Or msg = WM_STYLECHANGED Then
+            CheckTheme()
+        End If
+        Return IntPtr.Zero
+    End Function
+
 #End Region
 
 #Region "Métodos de Comparación y Seteo"

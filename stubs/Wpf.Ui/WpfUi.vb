@@ -8,10 +8,18 @@ Imports System.Windows.Media
 <Assembly: XmlnsDefinition("http://schemas.lepo.co/wpfui/2022/xaml", "Wpf.Ui.Controls")>
 
 Namespace Wpf.Ui.Controls
+    ''' <summary>
+    ''' A window whose background and text follow the applied theme.
+    ''' </summary>
     Public Class UiWindow
         Inherits Window
 
         Public Property ExtendsContentIntoTitleBar As Boolean
+
+        Public Sub New()
+            SetResourceReference(BackgroundProperty, "ApplicationBackgroundBrush")
+            SetResourceReference(ForegroundProperty, "TextFillColorPrimaryBrush")
+        End Sub
     End Class
 
     ''' <summary>
@@ -20,12 +28,15 @@ Namespace Wpf.Ui.Controls
     Public Class TitleBar
         Inherits TextBlock
 
+        Public Shared ReadOnly TitleProperty As DependencyProperty = DependencyProperty.Register("Title", GetType(String), GetType(TitleBar),
+            New PropertyMetadata(Nothing, Sub(barra, e) CType(barra, TitleBar).Text = e.NewValue))
+
         Public Property Title As String
             Get
-                Return Text
+                Return GetValue(TitleProperty)
             End Get
             Set(value As String)
-                Text = value
+                SetValue(TitleProperty, value)
             End Set
         End Property
 
@@ -80,12 +91,21 @@ Namespace Wpf.Ui.Appearance
         Private _actual As ThemeType = ThemeType.Unknown
 
         ''' <summary>
-        ''' Records the theme and sets the application's text brush for it.
+        ''' Records the theme and sets the application's text and background brushes for it. The
+        ''' check boxes, radio buttons and labels, whose own style fixes their text colour, take the
+        ''' theme's text brush.
         ''' </summary>
         Public Sub Apply(tema As ThemeType, fondo As BackgroundType, actualizarAcento As Boolean, forzar As Boolean)
             _actual = tema
             If Application.Current IsNot Nothing Then
-                Application.Current.Resources("TextFillColorPrimaryBrush") = New SolidColorBrush(If(tema = ThemeType.Dark, Colors.White, Colors.Black))
+                Dim recursos As ResourceDictionary = Application.Current.Resources
+                recursos("TextFillColorPrimaryBrush") = New SolidColorBrush(If(tema = ThemeType.Dark, Colors.White, Colors.Black))
+                recursos("ApplicationBackgroundBrush") = New SolidColorBrush(If(tema = ThemeType.Dark, Color.FromRgb(32, 32, 32), Colors.White))
+                For Each tipo In {GetType(CheckBox), GetType(RadioButton), GetType(Label)}
+                    Dim estilo As New Style(tipo)
+                    estilo.Setters.Add(New Setter(Control.ForegroundProperty, New DynamicResourceExtension("TextFillColorPrimaryBrush")))
+                    recursos(tipo) = estilo
+                Next
             End If
         End Sub
 
