@@ -99,11 +99,13 @@ Public Class ConfiguracionImagenPage
         CONFIG.ModoNocturnoHasta = cmbHastaHorasNocturno.SelectedValue & ":" & cmbHastaMinutosNocturno.SelectedValue
 
         ' Settings are saved before the adjustment and the current wallpaper are reapplied, so
-        ' both use the new values.
+        ' both use the new values. With no wallpaper set yet, there is nothing to reapply.
         GuardarConfiguracion()
 
-        EstablecerAjuste(CONFIG.AjustePantalla, Nothing)
-        EstablecerFondo(FONDO_ACTUAL)
+        If FONDO_ACTUAL IsNot Nothing Then
+            EstablecerAjuste(CONFIG.AjustePantalla, Nothing)
+            EstablecerFondo(FONDO_ACTUAL)
+        End If
 
         MainWindow.NavigateTo(PaginaEnum.INICIO)
         InicioPage.RecargarFondo(True)

@@ -17,10 +17,12 @@ Public Module DBManager
 
     Public Sub EliminarFondosDeLista(lista As MiLista, walls As List(Of Wallpaper))
         SaveJsonAsFile(MIS_LISTAS, MIS_LISTAS_FILE)
+        AvisarSincronizacion()
     End Sub
 
     Public Sub InsertarFondosEnLista(lista As MiLista, walls As List(Of Wallpaper))
         SaveJsonAsFile(MIS_LISTAS, MIS_LISTAS_FILE)
+        AvisarSincronizacion()
     End Sub
 
     Private Sub GuardarTabla(tabla As String)
@@ -29,19 +31,23 @@ Public Module DBManager
                 SaveJsonAsFile(HistorialManager.GetHistorial(), HISTORIAL_FILE)
             Case "FAVORITOS"
                 SaveJsonAsFile(FAVORITOS, FAVORITOS_FILE)
+                AvisarSincronizacion()
             Case "LISTA_NEGRA"
                 SaveJsonAsFile(LISTA_NEGRA, LISTA_NEGRA_FILE)
+                AvisarSincronizacion()
         End Select
     End Sub
 
     ''' <summary>
     ''' Reads the blacklist, favourites, lists and history back; a missing (or null) table is empty.
+    ''' The history's newest entry, the wallpaper set last, is the current one.
     ''' </summary>
     Public Sub CargarTablas()
         LISTA_NEGRA = LeerTabla(Of List(Of Wallpaper))(LISTA_NEGRA_FILE)
         FAVORITOS = LeerTabla(Of List(Of Wallpaper))(FAVORITOS_FILE)
         MIS_LISTAS = LeerTabla(Of List(Of MiLista))(MIS_LISTAS_FILE)
         HistorialManager.CargarHistorial(LeerTabla(Of List(Of Wallpaper))(HISTORIAL_FILE))
+        FONDO_ACTUAL = HistorialManager.GetHistorial().FirstOrDefault
     End Sub
 
     Private Function LeerTabla(Of T As New)(archivo As String) As T

@@ -24,7 +24,8 @@ Public Class ExplorarListasPage
 
         Dim Listas = WebListasManager.ObtenerListas()
 
-        ' Cleared only after the fetch, so old results stay if it throws.
+        ' Cleared only after the fetch, so old results stay when it fails.
+        If Listas Is Nothing Then Return
         PanelResultados.Children.Clear()
         For Each Lista In Listas
 

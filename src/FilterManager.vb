@@ -10,8 +10,8 @@ Public Class FilterManager
 
     Public Function AplicarFiltros(fondo As String) As String
         Dim filtrosAAplicar As List(Of IFilter) = ObtenerFiltrosAAplicar()
-        ' With no filters, the original path is returned without touching the file.
-        If filtrosAAplicar.Count = 0 Then Return fondo
+        ' With no filter and no blur to do, the original path is returned without touching the file.
+        If filtrosAAplicar.Count = 0 AndAlso Not DebeDifuminar(fondo) Then Return fondo
 
         Dim newName As String = NombreCorto(fondo)
         For Each fid In filtrosAAplicar

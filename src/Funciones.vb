@@ -60,6 +60,14 @@ Public Module Funciones
 
     Public Sub GuardarConfiguracion()
         SaveJsonAsFile(CONFIG, CONFIG_FILE)
+        AvisarSincronizacion()
+    End Sub
+
+    ''' <summary>
+    ''' Tells sync, once it has started, that the data it sends has changed.
+    ''' </summary>
+    Friend Sub AvisarSincronizacion()
+        If SYNC_MANAGER IsNot Nothing Then SYNC_MANAGER.NotifySyncNeeded()
     End Sub
 
     Public Sub SaveJsonAsFile(obj As Object, archivo As String)
@@ -75,9 +83,16 @@ Public Module Funciones
     End Function
 
     ''' <summary>
-    ''' This installation's id, the one that sync and likes send.
+    ''' The id under which sync keeps this Windows user's data on this machine: Windows' MachineGuid
+    ''' with the user name, hashed. It doesn't depend on the settings that sync restores;
+    ''' CONFIG.UsuarioUUID only where the MachineGuid can't be read.
     ''' </summary>
     Public Function GetUniqueId() As String
+        Try
+            Dim maquina As Object = Microsoft.Win32.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Cryptography", "MachineGuid", Nothing)
+            If maquina IsNot Nothing Then Return HashManager.GetStringMD5(maquina & Environment.UserName)
+        Catch ex As Exception
+        End Try
         Return CONFIG.UsuarioUUID
     End Function
 

@@ -66,7 +66,7 @@ Public Module WallpaperManager
                 resultado = res.Resultado
             Else
                 fondo = ObtenerFondoDeListas()
-                If IO.File.Exists(fondo.LocalUrl) Then resultado = CambioFondoResult.ESTABLECIDO
+                If ObtenerArchivo(fondo) Then resultado = CambioFondoResult.ESTABLECIDO
             End If
             If resultado = CambioFondoResult.ESTABLECIDO Then
                 EstablecerFondoActual(fondo)
@@ -94,10 +94,26 @@ Public Module WallpaperManager
         Return fondos(New Random().Next(fondos.Count))
     End Function
 
+    ''' <summary>
+    ''' Sets the wallpaper and makes it the current one; nothing is set when its file can't be had.
+    ''' </summary>
     Public Sub EstablecerFondoActual(wall As Wallpaper)
+        If Not ObtenerArchivo(wall) Then Return
         FONDO_ACTUAL = wall
         EstablecerFondo(wall)
     End Sub
+
+    ''' <summary>
+    ''' True when the wallpaper's file is here. One that isn't (a downloaded web list's) is first
+    ''' fetched through the provider of its ProviderName.
+    ''' </summary>
+    Friend Function ObtenerArchivo(wall As Wallpaper) As Boolean
+        If Not IO.File.Exists(wall.LocalUrl) Then
+            Dim proveedor = TryCast(PROVIDERS.Find(Function(p) p.GetNombre() = wall.ProviderName), AbstractProvider)
+            If proveedor IsNot Nothing Then proveedor.DescargarFondo(wall)
+        End If
+        Return IO.File.Exists(wall.LocalUrl)
+    End Function
 
     ''' <summary>
     ''' The stored file with the chosen filters as the desktop wallpaper, with the chosen fit.
@@ -142,9 +158,10 @@ Public Module WallpaperManager
     End Sub
 
     ''' <summary>
-    ''' Adds FONDO_ACTUAL to that list and stores it.
+    ''' Adds FONDO_ACTUAL to that list, when the list doesn't hold it yet, and stores it.
     ''' </summary>
     Public Sub AgregarActualAMiLista(lista As MiLista)
+        If lista.Fondos.Contains(FONDO_ACTUAL) Then Return
         lista.Fondos.Add(FONDO_ACTUAL)
         DBManager.InsertarFondosEnLista(lista, New List(Of Wallpaper) From {FONDO_ACTUAL})
     End Sub

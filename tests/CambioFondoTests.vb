@@ -101,7 +101,7 @@ Public Class CambioFondoTests
     End Sub
 
     <Fact>
-    Public Sub DescargarFondoGuardaAvisaYReutiliza()
+    Public Sub DescargarFondoDeListaGuardaAvisaYReutiliza()
         Preparar()
         Dim libre As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         libre.Start()
@@ -121,9 +121,13 @@ Public Class CambioFondoTests
         Dim observador As New Observador
         WallpaperManager.AgregarHandler(observador)
         Dim proveedor As New ProveedorLocal With {.Url = $"http://localhost:{puerto}"}
-        Dim fondo As New Wallpaper(proveedor, CategoriasEnum.Autos, Nothing, "/img/descarga-1.jpg", 1080, 1920)
+        PROVIDERS = New List(Of IProvider) From {proveedor}
+        ' A downloaded web list's wallpaper, with its path on another machine, is fetched through
+        ' the provider of its name.
+        Dim fondo As New Wallpaper With {.ProviderName = proveedor.GetNombre(), .Categoria = CategoriasEnum.Autos,
+            .RemoteUrl = "/img/descarga-1.jpg", .LocalUrl = "C:\Otra\Fondos\descarga-1.jpg", .Height = 1080, .Width = 1920}
 
-        proveedor.DescargarFondo(fondo)
+        Assert.True(WallpaperManager.ObtenerArchivo(fondo))
         atender.Wait()
         servidor.Stop()
         Dim local As String = IO.Path.Combine(CARPETA_FONDOS, "descarga-1.jpg")
@@ -137,6 +141,10 @@ Public Class CambioFondoTests
         Dim otra As New Wallpaper(proveedor, CategoriasEnum.Autos, Nothing, "/img/descarga-1.jpg", 1080, 1920)
         proveedor.DescargarFondo(otra)
         Assert.Equal(local, otra.LocalUrl)
+        ' With no provider to fetch it from, nothing is set.
+        FONDO_ACTUAL = Nothing
+        WallpaperManager.EstablecerFondoActual(New Wallpaper With {.ProviderName = "Otro", .RemoteUrl = "/img/x.jpg", .LocalUrl = "C:\Otra\x.jpg"})
+        Assert.Null(FONDO_ACTUAL)
     End Sub
 
     <Fact>
@@ -196,6 +204,15 @@ Public Class CambioFondoTests
         End Using
         Dim fm As New FilterManager
         Assert.Equal(original, fm.AplicarFiltros(original))
+        ' The blur alone, of a square image on a 16:9 screen: its stored copy is taken.
+        Dim cuadrada As String = IO.Path.Combine(carpeta, "cuadrada.jpg")
+        Using img As New Image(Of Rgba32)(40, 40, New Rgba32(120, 80, 200))
+            img.SaveAsJpeg(cuadrada)
+        End Using
+        IO.File.WriteAllText(IO.Path.Combine(carpeta, "cuadrada_difu.jpg"), "ya estaba")
+        CONFIG.DifuminadoBordes = True
+        Assert.Equal(IO.Path.Combine(carpeta, "cuadrada_difu.jpg"), fm.AplicarFiltros(cuadrada))
+        CONFIG.DifuminadoBordes = False
 
         CONFIG.AumentarContraste = True
         CONFIG.AumentarSaturacion = True

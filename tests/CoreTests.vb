@@ -58,6 +58,10 @@ Public Class CoreTests
         Assert.Equal(Fondo("h10.jpg"), HistorialManager.GetHistorial().First)
         Assert.Single(HistorialManager.GetHistorial(), Fondo("h10.jpg"))
         AssertTablasIgualesAMemoria()
+        ' The start takes the wallpaper set last as the current one.
+        FONDO_ACTUAL = Nothing
+        DBManager.CargarTablas()
+        Assert.Equal(Fondo("h10.jpg"), FONDO_ACTUAL)
 
         HistorialManager.QuitarDeHistorial(Fondo("h20.jpg"))
         Assert.DoesNotContain(Fondo("h20.jpg"), HistorialManager.GetHistorial())
@@ -67,8 +71,8 @@ Public Class CoreTests
     <Fact>
     Public Sub QuitarDeHistorialBorraSoloArchivosQueNadieGuarda()
         Preparar()
-        Dim suelto = Fondo("suelto.jpg"), favorito = Fondo("favorito.jpg"), enLista = Fondo("enlista.jpg")
-        Dim archivos = {"suelto.jpg", "suelto_blue.jpg", "favorito.jpg", "favorito_blue.jpg", "enlista.jpg"}
+        Dim suelto = Fondo("suelto.jpg"), favorito = Fondo("favorito.jpg"), enLista = Fondo("enlista.jpg"), enNegra = Fondo("negra.jpg"), actual = Fondo("actual.jpg")
+        Dim archivos = {"suelto.jpg", "suelto_blue.jpg", "favorito.jpg", "favorito_blue.jpg", "enlista.jpg", "negra.jpg", "actual.jpg"}
         For Each a In archivos
             IO.File.WriteAllText(IO.Path.Combine(CARPETA_FONDOS, a), "x")
         Next
@@ -77,12 +81,14 @@ Public Class CoreTests
         Dim lista As New MiLista With {.Nombre = "L", .UUID = "u1", .Fondos = New List(Of Wallpaper) From {enLista}}
         MIS_LISTAS.Add(lista)
         DBManager.InsertarFondosEnLista(lista, lista.Fondos)
-        For Each w In {suelto, favorito, enLista}
+        LISTA_NEGRA.Add(enNegra)
+        DBManager.InsertarFondo("LISTA_NEGRA", enNegra)
+        For Each w In {suelto, favorito, enLista, enNegra, actual}
             FONDO_ACTUAL = w
             HistorialManager.AgregarActualAHistorial()
         Next
 
-        For Each w In {suelto, favorito, enLista}
+        For Each w In {suelto, favorito, enLista, enNegra, actual}
             HistorialManager.QuitarDeHistorial(w)
         Next
 
@@ -92,6 +98,8 @@ Public Class CoreTests
         Assert.True(IO.File.Exists(favorito.LocalUrl))
         Assert.True(IO.File.Exists(IO.Path.Combine(CARPETA_FONDOS, "favorito_blue.jpg")))
         Assert.True(IO.File.Exists(enLista.LocalUrl))
+        Assert.True(IO.File.Exists(enNegra.LocalUrl))
+        Assert.True(IO.File.Exists(actual.LocalUrl))
         AssertTablasIgualesAMemoria()
     End Sub
 
@@ -155,7 +163,7 @@ Public Class CoreTests
             Assert.IsType(Of DebugLogger)(LOGGER)
             Assert.IsType(Of EstadisticaManagerImpl)(ESTADISTICA_MANAGER)
             Assert.Equal("http://localhost:1/", DEBUG_CONFIG.URL)
-            Assert.Equal(uuid, GetUniqueId())
+            Assert.Equal(uuid, CONFIG.UsuarioUUID)
             Assert.Equal(AjusteEnum.Centro.Id, CONFIG.AjustePantalla.Id)
             Assert.Equal(OpcionProporcionEnum.Exacta.Id, CONFIG.ProporcionPermitida.Id)
         Finally

@@ -72,7 +72,8 @@ Public Class WebTests
             Assert.Equal("{""listas"":""Mar,Campo""}", Pedir(cliente, HttpMethod.Post, base & "listas").Item2)
 
             Assert.Equal("{""estado"":""OK""}", Pedir(cliente, HttpMethod.Post, base & "agregar-a-lista", "data={""lista"":""Campo""}").Item2)
-            Assert.Contains(fondo, MIS_LISTAS(1).Fondos)
+            Assert.Equal("{""estado"":""OK""}", Pedir(cliente, HttpMethod.Post, base & "agregar-a-lista", "data={""lista"":""Campo""}").Item2)
+            Assert.Equal({fondo}, MIS_LISTAS(1).Fondos)
             Assert.Equal("{""estado"":""ERROR""}", Pedir(cliente, HttpMethod.Post, base & "agregar-a-lista", "data=no es json").Item2)
 
             Assert.Equal((HttpStatusCode.BadRequest, "{""estado"":""URL INVALIDA""}"), Pedir(cliente, HttpMethod.Get, base & "nada"))

@@ -98,8 +98,9 @@ Namespace ElMariachi.Http.Server
     End Interface
 
     ''' <summary>
-    ''' Listens on IPAddress:Port (IPAddress.Any: every interface) and hands each request to the
-    ''' handler on its own task; the returned task runs as long as the server listens.
+    ''' Listens on IPAddress:Port (IPAddress.Any: every interface, or localhost alone where Windows
+    ''' refuses that prefix) and hands each request to the handler on its own task; the returned
+    ''' task runs as long as the server listens.
     ''' </summary>
     Friend Class HttpServer
         Implements IHttpServer
@@ -110,7 +111,14 @@ Namespace ElMariachi.Http.Server
             Dim host As String = If(IPAddress.Equals(IPAddress.Any), "+", IPAddress.ToString())
             Dim listener As New HttpListener
             listener.Prefixes.Add("http://" & host & ":" & Port & "/")
-            listener.Start()
+            Try
+                listener.Start()
+            Catch ex As HttpListenerException When host = "+"
+                ' Windows allows "+" only to an elevated process or a reserved URL.
+                listener = New HttpListener
+                listener.Prefixes.Add("http://localhost:" & Port & "/")
+                listener.Start()
+            End Try
             Do
                 Dim contexto As HttpListenerContext = Await listener.GetContextAsync()
                 Dim __ = Task.Run(Sub()
