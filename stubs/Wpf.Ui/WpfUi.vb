@@ -92,8 +92,8 @@ Namespace Wpf.Ui.Appearance
 
         ''' <summary>
         ''' Records the theme and sets the application's text and background brushes for it. The
-        ''' check boxes, radio buttons and labels, whose own style fixes their text colour, take the
-        ''' theme's text brush.
+        ''' check boxes, radio buttons, labels and lists, whose own style fixes their colours, take
+        ''' the theme's text brush, and the lists its background too.
         ''' </summary>
         Public Sub Apply(tema As ThemeType, fondo As BackgroundType, actualizarAcento As Boolean, forzar As Boolean)
             _actual = tema
@@ -101,9 +101,12 @@ Namespace Wpf.Ui.Appearance
                 Dim recursos As ResourceDictionary = Application.Current.Resources
                 recursos("TextFillColorPrimaryBrush") = New SolidColorBrush(If(tema = ThemeType.Dark, Colors.White, Colors.Black))
                 recursos("ApplicationBackgroundBrush") = New SolidColorBrush(If(tema = ThemeType.Dark, Color.FromRgb(32, 32, 32), Colors.White))
-                For Each tipo In {GetType(CheckBox), GetType(RadioButton), GetType(Label)}
+                For Each tipo In {GetType(CheckBox), GetType(RadioButton), GetType(Label), GetType(ListBox), GetType(ListView)}
                     Dim estilo As New Style(tipo)
                     estilo.Setters.Add(New Setter(Control.ForegroundProperty, New DynamicResourceExtension("TextFillColorPrimaryBrush")))
+                    If GetType(ListBox).IsAssignableFrom(tipo) Then
+                        estilo.Setters.Add(New Setter(Control.BackgroundProperty, New DynamicResourceExtension("ApplicationBackgroundBrush")))
+                    End If
                     recursos(tipo) = estilo
                 Next
             End If
