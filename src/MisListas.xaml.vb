@@ -110,6 +110,7 @@ Public Class MisListas
 
     Public Sub OnClickEstablecer(wall As Wallpaper) Implements ListaWallsItemManager.OnClickEstablecer
         WallpaperManager.EstablecerFondoActual(wall)
-        HistorialManager.AgregarActualAHistorial()
+        ' A web list's wallpaper whose file couldn't be fetched isn't set, and stays out of the history.
+        If FONDO_ACTUAL Is wall Then HistorialManager.AgregarActualAHistorial()
     End Sub
 End Class
