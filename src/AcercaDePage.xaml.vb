@@ -17,6 +17,7 @@ Class AcercaDePage
         ' earlier visit from reaching the download button before the new check ends.
         If e.NewValue = True Then
             versionNueva = Nothing
+            btnDescargar.Visibility = Visibility.Hidden
 
             Dim v = System.Reflection.Assembly.GetEntryAssembly().GetName().Version
             Dim versionStr = "v" & v.Major & "." & v.Minor & "." & v.Build & "." & v.Revision

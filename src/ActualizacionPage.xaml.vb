@@ -20,6 +20,7 @@ Class ActualizacionPage
         Instance = Me
 
         If PendienteActualizar Then
+            PendienteActualizar = False
             IniciarActualizacion(version)
         End If
     End Sub

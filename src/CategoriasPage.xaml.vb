@@ -158,6 +158,8 @@ Public Class CategoriasPage : Implements CategoriaSeleccionadaListener, IThemeCh
     End Sub
 
     Private Sub HijasOcultasLbl_MouseDoubleClick(sender As Object, e As MouseButtonEventArgs) Handles HijasOcultasLbl.MouseDoubleClick
+        ' The ticks not yet saved are kept through the reload.
+        GuardarCambios()
         CONFIG.MostrarCategoriasOcultas = Not CONFIG.MostrarCategoriasOcultas
         GuardarConfiguracion()
         CargarCategorias()

@@ -43,10 +43,11 @@ Class DPAPI
     Private disposedValue As Boolean
 
     Public Sub New(ByVal DataIn As String)
-        ' Byte size of the text, e.g. 5 chars times SystemDefaultCharSize 2 gives 10 bytes.
+        ' Byte size of the text, e.g. 5 chars times SystemDefaultCharSize 2 gives 10 bytes, rounded
+        ' up to whole blocks: 16.
         Me._cbData = (DataIn.Length * (Marshal.SystemDefaultCharSize))
-        Me._cbData = ((Me._cbData / DVAPI.CRYPTPROTECTMEMORY.PROTECTMEMORY_BLOCK_SIZE) _
-                    * (DVAPI.CRYPTPROTECTMEMORY.PROTECTMEMORY_BLOCK_SIZE + 1))
+        Me._cbData = (((Me._cbData + DVAPI.CRYPTPROTECTMEMORY.PROTECTMEMORY_BLOCK_SIZE - 1) \ DVAPI.CRYPTPROTECTMEMORY.PROTECTMEMORY_BLOCK_SIZE) _
+                    * DVAPI.CRYPTPROTECTMEMORY.PROTECTMEMORY_BLOCK_SIZE)
         Dim _pinData(Me._cbData) As Byte
         ' Pinned so the native calls and Marshal.Copy see a fixed address until Dispose frees the
         ' handle.
@@ -55,19 +56,21 @@ Class DPAPI
     End Sub
 
     Public Function Encrypt(ByVal DataIn As String) As String
-        CryptProtectMemory(Me._gcHandle.AddrOfPinnedObject, Me._cbData,
-                           DVAPI.CRYPTPROTECTMEMORY.PROTECTMEMORY_SAME_PROCESS)
-        Dim cipherTextChars(DataIn.Length - 1) As Char
-        Marshal.Copy(Me._gcHandle.AddrOfPinnedObject, cipherTextChars, 0, DataIn.Length)
+        If Not CryptProtectMemory(Me._gcHandle.AddrOfPinnedObject, Me._cbData,
+                           DVAPI.CRYPTPROTECTMEMORY.PROTECTMEMORY_SAME_PROCESS) Then Throw New ComponentModel.Win32Exception()
+        ' The whole protected block is returned, so UnprotectData gets every byte back.
+        Dim cipherTextChars(Me._cbData \ Marshal.SystemDefaultCharSize - 1) As Char
+        Marshal.Copy(Me._gcHandle.AddrOfPinnedObject, cipherTextChars, 0, cipherTextChars.Length)
         Return New String(cipherTextChars)
     End Function
 
     Public Function Decrypt(ByVal DataIn As String) As String
-        CryptUnprotectMemory(Me._gcHandle.AddrOfPinnedObject, Me._cbData,
-                             DVAPI.CRYPTPROTECTMEMORY.PROTECTMEMORY_SAME_PROCESS)
+        If Not CryptUnprotectMemory(Me._gcHandle.AddrOfPinnedObject, Me._cbData,
+                             DVAPI.CRYPTPROTECTMEMORY.PROTECTMEMORY_SAME_PROCESS) Then Throw New ComponentModel.Win32Exception()
         Dim plainTextChars(DataIn.Length - 1) As Char
         Marshal.Copy(Me._gcHandle.AddrOfPinnedObject, plainTextChars, 0, DataIn.Length)
-        Return New String(plainTextChars)
+        ' The block's padding comes back as trailing NUL characters.
+        Return New String(plainTextChars).TrimEnd(ChrW(0))
     End Function
 
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)

@@ -98,8 +98,8 @@ Public Class EncuestaPage
         Next
         If Seleccionado IsNot Nothing Then
 
-            ' A vote requires non-blank comment text, whichever option is chosen.
-            If OtrosTexto.Text.Trim = "" Then
+            ' The "others" option requires non-blank comment text.
+            If Seleccionado Is OtrosRadio AndAlso OtrosTexto.Text.Trim = "" Then
                 ShowHelp("Error", Languages.Language.encuesta_otros_obligatorio)
                 Return
             End If

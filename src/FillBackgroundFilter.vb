@@ -8,7 +8,7 @@ Public Class FillBackgroundFilter
     Inherits IFilter
 
     Protected Overrides Function GetSufijoFiltro() As String
-        Return "_fillbk_n" & nivel.Id
+        Return "_fillbk"
     End Function
 
     Public Overrides Function GetNiveles() As List(Of NivelFiltro)
@@ -18,9 +18,9 @@ Public Class FillBackgroundFilter
 
     Friend Overrides Function GetFilterAction() As Action(Of IImageProcessingContext)
         Return Sub(ctx)
-                   ' Intensity levels stay at 100; only the brush size follows the chosen level,
-                   ' rounded by CInt.
-                   ctx.OilPaint(100, CInt(nivel.Valor))
+                   ' Transparent areas (PNG, GIF) get a solid black background. With no levels,
+                   ' the suffix stays fixed.
+                   ctx.BackgroundColor(Color.Black)
                End Sub
     End Function
 End Class

@@ -34,21 +34,22 @@ Public Class FilterManager
 
         Using fileStream = System.IO.File.OpenRead(fondo)
             Dim img As Image = SixLabors.ImageSharp.Image.Load(fileStream)
+            Try
+                ' Filters run in list order, which is the same order used to build the name.
+                For Each fid In filtrosAAplicar
+                    img.Mutate(fid.GetFilterAction())
+                Next
 
-            ' Filters run in list order, which is the same order used to build the name.
-            For Each fid In filtrosAAplicar
-                img.Mutate(fid.GetFilterAction())
-            Next
+                ' Blurring runs after the filters, on the filtered image, and may replace img with
+                ' a new image.
+                If CONFIG.DifuminadoBordes Then
+                    img = RealizarAjusteConDifuminado(img)
+                End If
 
-            ' Blurring runs after the filters, on the filtered image, and may replace img with a
-            ' new image.
-            If CONFIG.DifuminadoBordes Then
-                img = RealizarAjusteConDifuminado(img)
-            End If
-
-            img.Save(fondoConFiltros)
-
-            img.Dispose()
+                img.Save(fondoConFiltros)
+            Finally
+                img.Dispose()
+            End Try
             fileStream.Close()
         End Using
 
@@ -145,8 +146,8 @@ Public Class FilterManager
                                                                          ctx.Crop(cropWidth, cropHeight)
 
                                                                          imagen.Mutate(GetAccionEscaladoMin())
-                                                                         Dim posX As Integer = (SCREEN_WIDTH - imagen.Width) / 2
-                                                                         Dim posY As Integer = (SCREEN_HEIGHT - imagen.Height) / 2
+                                                                         Dim posX As Integer = (cropWidth - imagen.Width) / 2
+                                                                         Dim posY As Integer = (cropHeight - imagen.Height) / 2
                                                                          Dim drawLocation = New Point(posX, posY)
                                                                          ctx.DrawImage(imagen, drawLocation, 1.0F)
                                                                      End Sub)

@@ -63,9 +63,9 @@ Public Class HttpServiceManager
                 Next
                 Dim nombresListas As String = String.Join(", ", listasQuePosee.Select(Function(x) x.Nombre).ToList)
 
-                Salida = "{""imagenActual"":""" & NombreCorto(FONDO_ACTUAL.LocalUrl) & """,""listas"":""" & nombresListas & """}"
+                Salida = "{""imagenActual"":" & GetJson(NombreCorto(FONDO_ACTUAL.LocalUrl)) & ",""listas"":" & GetJson(nombresListas) & "}"
             ElseIf request.AbsRequestUri.AbsolutePath = "/listas" Then
-                Salida = "{""listas"":""" & String.Join(",", MIS_LISTAS.Select(Function(L) L.Nombre)) & """}"
+                Salida = "{""listas"":" & GetJson(String.Join(",", MIS_LISTAS.Select(Function(L) L.Nombre))) & "}"
             ElseIf request.AbsRequestUri.AbsolutePath = "/agregar-a-lista" Then
                 Dim nombreLista As String = New IO.StreamReader(request.InputStream).ReadToEnd
                 nombreLista = nombreLista.Replace("data=", "")

@@ -46,23 +46,23 @@ Module MeGustanManager
 
     Private Sub EnviarPedido()
         Dim T As New Threading.Thread(AddressOf EnviarPedidoThread)
-        T.Start()
+        T.Start(PedidoElem)
     End Sub
 
 
-    Private Sub EnviarPedidoThread()
+    Private Sub EnviarPedidoThread(PedidoElem As MeGustaElem)
         Try
             Dim respuesta As String = DoPost(Of String, MeGustaElem)(PedidoElem, ME_GUSTA_URL)
             If respuesta.Contains("thumb") Then
                 Dim T As New Threading.Thread(AddressOf EnviarThumbThread)
-                T.Start()
+                T.Start(PedidoElem)
             End If
         Catch ex As Exception
 
         End Try
     End Sub
 
-    Private Sub EnviarThumbThread()
+    Private Sub EnviarThumbThread(PedidoElem As MeGustaElem)
         Try
             Dim t As New ThumbData
             t.operacion = "THUMB"
@@ -77,12 +77,13 @@ Module MeGustanManager
 
     Private Function CrearThumbnailBase64(elem As MeGustaElem) As String
         Dim bmi As New Windows.Media.Imaging.BitmapImage()
-        Dim fs As FileStream = System.IO.File.OpenRead(elem.localurl)
-        bmi.BeginInit()
-        bmi.CacheOption = Windows.Media.Imaging.BitmapCacheOption.OnLoad
-        bmi.DecodePixelWidth = 300
-        bmi.StreamSource = fs
-        bmi.EndInit()
+        Using fs As FileStream = System.IO.File.OpenRead(elem.localurl)
+            bmi.BeginInit()
+            bmi.CacheOption = Windows.Media.Imaging.BitmapCacheOption.OnLoad
+            bmi.DecodePixelWidth = 300
+            bmi.StreamSource = fs
+            bmi.EndInit()
+        End Using
         Dim encoder As Windows.Media.Imaging.JpegBitmapEncoder = New Windows.Media.Imaging.JpegBitmapEncoder
         encoder.Frames.Add(Windows.Media.Imaging.BitmapFrame.Create(bmi))
         Dim OutputStream As New MemoryStream()
@@ -90,8 +91,6 @@ Module MeGustanManager
         Dim base64 As String = Convert.ToBase64String(OutputStream.ToArray())
         OutputStream.Close()
         OutputStream.Dispose()
-        fs.Close()
-        fs.Dispose()
         Return base64
 
     End Function

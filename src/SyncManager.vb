@@ -30,6 +30,8 @@ Public Class SyncManager
                 End If
             End If
         Catch ex As Exception
+            ' The remote state is unknown (already logged): changes are still pushed on the ticks.
+            Timer.Start()
         End Try
     End Sub
 
@@ -92,8 +94,11 @@ Public Class SyncManager
             Dim json As String = GetJson(datos)
             DoPost(System.Text.Encoding.UTF8.GetBytes("data=" & json), UrlsManager.SYNC_URL)
         Catch ex As Exception
-            ' Undoes the increment made in ObtenerDatosAEnviar.
+            ' Undoes the increment made in ObtenerDatosAEnviar, and the push is tried again on the
+            ' next tick.
             CONFIG.SyncId -= 1
+            MustSync = True
+            LOGGER.SaveLog("No se pudo enviar la sincronizacion", ex)
         End Try
         Timer.Start()
     End Sub

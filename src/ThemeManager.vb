@@ -31,11 +31,11 @@ Public Class ThemeManager
     ''' </summary>
     Public Sub RefreshCurrentTheme(ByVal CallListeners As Boolean)
         If CONFIG.Tema = TemaEnum.Claro.Id Then
-            THEME_MANAGER.EnableLight()
+            THEME_MANAGER.EnableLight(CallListeners)
         ElseIf CONFIG.Tema = TemaEnum.Oscuro.Id Then
-            THEME_MANAGER.EnableDark()
+            THEME_MANAGER.EnableDark(CallListeners)
         Else
-            THEME_MANAGER.EnableSystem()
+            THEME_MANAGER.EnableSystem(CallListeners)
         End If
     End Sub
 
@@ -99,13 +99,13 @@ Public Class ThemeManager
         End If
     End Sub
 
-    Public Sub EnableSystem()
+    Public Sub EnableSystem(Optional ByVal CallListeners As Boolean = True)
         Dim en As Integer = SystemTheme.GetTheme
         ' Unknown falls back to dark. Keep this rule in step with CheckTheme.
         If en = SystemTemeMode.Dark Or en = SystemTemeMode.Unknown Then
-            EnableDark()
+            EnableDark(CallListeners)
         Else
-            EnableLight()
+            EnableLight(CallListeners)
         End If
     End Sub
     

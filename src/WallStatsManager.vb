@@ -30,10 +30,10 @@ Module WallStatsManager
     ''' </summary>
     Private Sub EnviarPedido()
         Dim pedidoThr As New Thread(AddressOf EnviarPedidoThread)
-        pedidoThr.Start()
+        pedidoThr.Start(PedidoElem)
     End Sub
 
-    Private Sub EnviarPedidoThread()
+    Private Sub EnviarPedidoThread(PedidoElem As MeGustaElem)
         Try
             FuncionesHttp.DoPost(Of String, MeGustaElem)(PedidoElem, UrlsManager.ME_GUSTA_URL)
         Catch ex As Exception

@@ -99,7 +99,7 @@ Public Class WallpaperStockProvider
 
 
         Dim valor As Integer
-        If numerosPaginas.Count = 0 OrElse ultimaPagina Is Nothing OrElse ultimaPagina.Count = 0 Then
+        If numerosPaginas.Count = 0 OrElse ultimaPagina Is Nothing OrElse ultimaPagina.Count < 2 Then
             valor = 1 ' En el caso que solo sea 1 página de momento devolvamos 1
             ' The category's image count is only recorded for the category page itself, not for a
             ' sub-page picked at random.

@@ -21,8 +21,8 @@ Public Class WebListasManager
         For Each WL As MiLista In Funciones.MIS_LISTAS.FindAll(Function(L) L.EsMia = False).ToList
             Dim LT As MiLista = ObtenerLista(WL.UUID)
             If LT IsNot Nothing Then
-                WL.Fondos.Clear()
                 DBManager.EliminarFondosDeLista(WL, WL.Fondos)
+                WL.Fondos.Clear()
                 WL.Fondos.AddRange(LT.Fondos)
                 DBManager.InsertarFondosEnLista(WL, WL.Fondos)
             End If

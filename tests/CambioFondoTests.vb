@@ -74,10 +74,11 @@ Public Class CambioFondoTests
         proveedor.InicializarCategorias()
         Dim naturaleza As CategoriaProvider = proveedor.GetCategorias().Single(Function(c) c.Categoria Is CategoriasEnum.Naturaleza)
 
-        ' Category page (no pagination, so page 1) and page 1, in the file cache; detail pages in the memory cache.
+        ' Category page (a pagination block of a single link, so page 1) and page 1, in the file
+        ' cache; detail pages in the memory cache.
         Dim pagina As String = "<div class='image'><a href='/t-a.html'>a</a></div><div class='image'><a href='/t-b.html'>b</a></div><div class='image'><a href='/t-c.html'>c</a></div>"
         IO.Directory.CreateDirectory(CONFIG_DIR & "cache")
-        IO.File.WriteAllText(IO.Path.Combine(CONFIG_DIR, "cache", "WallpaperStock_16.json"), pagina)
+        IO.File.WriteAllText(IO.Path.Combine(CONFIG_DIR, "cache", "WallpaperStock_16.json"), "<div class='pagination'><a href='/p2'>2</a></div>" & pagina)
         IO.File.WriteAllText(IO.Path.Combine(CONFIG_DIR, "cache", "WallpaperStock_16_1.json"), pagina)
         For Each nombre In {"a", "b"}
             MemCacheManager.GetInstance().Agregar($"https://wallpaperstock.net/t-{nombre}.html",
@@ -230,6 +231,14 @@ Public Class CambioFondoTests
         IO.File.WriteAllText(deNoche, "ya estaba")
         Assert.Equal(deNoche, fm.AplicarFiltros(original))
         Assert.Equal("ya estaba", IO.File.ReadAllText(deNoche))
+
+        ' The fill filter gives transparent areas a black background.
+        Dim relleno As New FillBackgroundFilter
+        Assert.Equal("foto_fillbk.png", relleno.AplicarNombre("foto.png"))
+        Using img As New Image(Of Rgba32)(2, 2, New Rgba32(0, 0, 0, 0))
+            img.Mutate(relleno.GetFilterAction())
+            Assert.Equal(New Rgba32(0, 0, 0, 255), img(1, 1))
+        End Using
     End Sub
 
     <Fact>

@@ -16,13 +16,13 @@ Public Module XmlExportImport
 
     Public Function XmlImportFromFile(Of T)(InputFilename As String) As T
         Dim ReturnVariable As T
-        Dim xr As XmlReader = XmlReader.Create(InputFilename)
+        Using xr As XmlReader = XmlReader.Create(InputFilename)
 
-        Dim xs As XmlSerializer = New XmlSerializer(GetType(T))
-        ' Deserialize returns Object, and the implicit cast to T fails unless the XML root matches
-        ' T.
-        ReturnVariable = xs.Deserialize(xr)
-        xr.Dispose()
+            Dim xs As XmlSerializer = New XmlSerializer(GetType(T))
+            ' Deserialize returns Object, and the implicit cast to T fails unless the XML root
+            ' matches T.
+            ReturnVariable = xs.Deserialize(xr)
+        End Using
 
         Return ReturnVariable
     End Function
