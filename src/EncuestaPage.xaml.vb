@@ -58,6 +58,8 @@ Public Class EncuestaPage
 
     Public Sub ObtenerEncuesta()
         Datos = EncuestaManager.ObtenerDatosEncuesta(CONFIG.UsuarioUUID)
+        ' Nothing when no survey is pending, e.g. once the user has answered it.
+        If Datos Is Nothing Then Return
 
         Instance.Dispatcher.Invoke(Sub()
 
