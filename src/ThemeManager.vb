@@ -48,9 +48,9 @@ Public Class ThemeManager
             Dim en As Integer = SystemTheme.GetTheme
             ' Unknown is treated as dark, matching EnableSystem. If the two rules differed, each
             ' would keep undoing the other.
-            If (en = SystemTemeMode.Dark Or en = SystemTemeMode.Unknown) And IsLightEnabled() Then
+            If (en = SystemThemeMode.Dark Or en = SystemThemeMode.Unknown) And IsLightEnabled() Then
                 EnableDark()
-            ElseIf en = SystemTemeMode.Light And IsDarkEnabled() Then
+            ElseIf en = SystemThemeMode.Light And IsDarkEnabled() Then
                 EnableLight()
             End If
         End If
@@ -102,7 +102,7 @@ Public Class ThemeManager
     Public Sub EnableSystem(Optional ByVal CallListeners As Boolean = True)
         Dim en As Integer = SystemTheme.GetTheme
         ' Unknown falls back to dark. Keep this rule in step with CheckTheme.
-        If en = SystemTemeMode.Dark Or en = SystemTemeMode.Unknown Then
+        If en = SystemThemeMode.Dark Or en = SystemThemeMode.Unknown Then
             EnableDark(CallListeners)
         Else
             EnableLight(CallListeners)

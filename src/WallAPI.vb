@@ -1,5 +1,5 @@
 Namespace Global.WallAPI
-    Public Enum SystemTemeMode
+    Public Enum SystemThemeMode
         Light
         Dark
         Unknown
@@ -9,13 +9,13 @@ Namespace Global.WallAPI
         ''' <summary>
         ''' The Windows apps theme (AppsUseLightTheme); Unknown when the registry can't be read.
         ''' </summary>
-        Public Shared Function GetTheme() As SystemTemeMode
+        Public Shared Function GetTheme() As SystemThemeMode
             Try
                 Dim valor As Object = Microsoft.Win32.Registry.GetValue("HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Themes\Personalize", "AppsUseLightTheme", Nothing)
-                If valor Is Nothing Then Return SystemTemeMode.Unknown
-                Return If(CInt(valor) = 0, SystemTemeMode.Dark, SystemTemeMode.Light)
+                If valor Is Nothing Then Return SystemThemeMode.Unknown
+                Return If(CInt(valor) = 0, SystemThemeMode.Dark, SystemThemeMode.Light)
             Catch ex As Exception
-                Return SystemTemeMode.Unknown
+                Return SystemThemeMode.Unknown
             End Try
         End Function
     End Class

@@ -3,7 +3,7 @@ Imports SixLabors.ImageSharp
 Imports SixLabors.ImageSharp.PixelFormats
 
 ''' <summary>
-''' Change the wallpaper (issue 4): the provider on its own caches, the download, the choice of
+''' Change the wallpaper: the provider on its own caches, the download, the choice of
 ''' resolution, the categories of the settings, the filters and the random managers.
 ''' </summary>
 Public Class CambioFondoTests

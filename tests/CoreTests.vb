@@ -1,5 +1,5 @@
 ''' <summary>
-''' Core (issue 3): the stored tables against the in-memory lists, stored files leaving the
+''' Core: the stored tables against the in-memory lists, stored files leaving the
 ''' history, the wallpaper counter, and the settings read at the start.
 ''' </summary>
 Public Class CoreTests
