@@ -45,7 +45,7 @@ Class ActualizacionPage
                     Instance.btnCerrar.Content = Languages.Language.actualizar_cerrar
                 End If
 
-                ResfrescarEstado(texto)
+                RefrescarEstado(texto)
             Else
                 ConfirmarInicioActualizacion()
             End If
@@ -73,7 +73,7 @@ Class ActualizacionPage
             ' On failure the user is left with the manual download link and an error message.
             WebStatsManager.EnviarError("UPD1 - ", ex)
             MostrarBotonDescargaManual()
-            ResfrescarEstado(Languages.Language.actualizar_error)
+            RefrescarEstado(Languages.Language.actualizar_error)
         End Try
     End Sub
 
@@ -84,20 +84,20 @@ Class ActualizacionPage
                                    End Sub)
     End Sub
 
-    Friend Shared Sub ResfrescarEstado(estado As String)
+    Friend Shared Sub RefrescarEstado(estado As String)
         Instance.Dispatcher.Invoke(Sub()
                                        Instance.lblDescripcion.Text = estado
                                    End Sub)
     End Sub
 
-    Friend Shared Sub NotificarProgreso(length As Long, tamTotal As Long)
+    Friend Shared Sub NotificarProgreso(descargado As Long, tamTotal As Long)
         Instance.Dispatcher.Invoke(Sub()
                                        ' Floating point avoids integer division, so 512 of 2048
                                        ' gives 25. tamTotal must be above zero, or CInt gets NaN
                                        ' or infinity and throws.
-                                       Dim pivot = CInt(length * 1.0 / tamTotal * 100)
-                                       Instance.lblProgreso.Content = pivot & "%"
-                                       Instance.progressBar.Value = pivot
+                                       Dim porcentaje = CInt(descargado * 1.0 / tamTotal * 100)
+                                       Instance.lblProgreso.Content = porcentaje & "%"
+                                       Instance.progressBar.Value = porcentaje
                                    End Sub)
     End Sub
 

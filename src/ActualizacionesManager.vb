@@ -27,7 +27,7 @@ Public Module ActualizacionesManager
     ''' and ends the program. Throws on any failure.
     ''' </summary>
     Public Sub IniciarDescargaActualizacion(version As VersionAC)
-        ActualizarWindow.ResfrescarEstado(Languages.Language.actualizar_descargando)
+        ActualizarWindow.RefrescarEstado(Languages.Language.actualizar_descargando)
         Dim archivo As String = IO.Path.Combine(IO.Path.GetTempPath(), version.FileName)
         Using cliente As New HttpClient
             Using respuesta = cliente.Send(New HttpRequestMessage(HttpMethod.Get, UrlsManager.DESCARGAS_URL & version.FileName), HttpCompletionOption.ResponseHeadersRead)

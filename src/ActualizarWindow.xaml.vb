@@ -29,8 +29,8 @@ Public Class ActualizarWindow
         End Try
     End Sub
 
-    Friend Shared Sub ResfrescarEstado(estado As String)
-        ActualizacionPage.ResfrescarEstado(estado)
+    Friend Shared Sub RefrescarEstado(estado As String)
+        ActualizacionPage.RefrescarEstado(estado)
     End Sub
 
     Friend Shared Sub CloseMe()

@@ -23,7 +23,7 @@ Public Class CambiosWindow
                                 "?rnd=" & Guid.NewGuid.ToString)
     End Sub
 
-    Private Sub btnDescargar_Click(sender As Object, e As RoutedEventArgs) Handles btnDescargar.InnerButtonClick
+    Private Sub btnCerrar_Click(sender As Object, e As RoutedEventArgs) Handles btnCerrar.InnerButtonClick
         Me.Close()
     End Sub
 End Class
