@@ -14,8 +14,8 @@ Public Class FilterManager
         If filtrosAAplicar.Count = 0 AndAlso Not DebeDifuminar(fondo) Then Return fondo
 
         Dim newName As String = NombreCorto(fondo)
-        For Each fid In filtrosAAplicar
-            newName = fid.AplicarNombre(newName)
+        For Each filtro In filtrosAAplicar
+            newName = filtro.AplicarNombre(newName)
         Next
         If DebeDifuminar(fondo) Then
             ' Inserts "_difu" before the extension, so "foto.jpg" becomes "foto_difu.jpg". A name
@@ -36,8 +36,8 @@ Public Class FilterManager
             Dim img As Image = SixLabors.ImageSharp.Image.Load(fileStream)
             Try
                 ' Filters run in list order, which is the same order used to build the name.
-                For Each fid In filtrosAAplicar
-                    img.Mutate(fid.GetFilterAction())
+                For Each filtro In filtrosAAplicar
+                    img.Mutate(filtro.GetFilterAction())
                 Next
 
                 ' Blurring runs after the filters, on the filtered image, and may replace img with
@@ -96,8 +96,8 @@ Public Class FilterManager
     ''' </summary>
     Friend Function EsImagenFiltrada(path As String)
         Dim filtrosAAplicar As List(Of IFilter) = ObtenerFiltrosAAplicar()
-        For Each fid In filtrosAAplicar
-            If fid.EsImagenFiltrada(path) Then Return True
+        For Each filtro In filtrosAAplicar
+            If filtro.EsImagenFiltrada(path) Then Return True
         Next
         Return False
     End Function
@@ -148,8 +148,7 @@ Public Class FilterManager
                                                                          imagen.Mutate(GetAccionEscaladoMin())
                                                                          Dim posX As Integer = (cropWidth - imagen.Width) / 2
                                                                          Dim posY As Integer = (cropHeight - imagen.Height) / 2
-                                                                         Dim drawLocation = New Point(posX, posY)
-                                                                         ctx.DrawImage(imagen, drawLocation, 1.0F)
+                                                                         ctx.DrawImage(imagen, New Point(posX, posY), 1.0F)
                                                                      End Sub)
 
             ' The original is disposed only after Clone has finished drawing it, and the clone is

@@ -58,8 +58,7 @@ Public Class PriorizadoCategoriaRandomManager
         Public Max As Integer
 
         Public Overrides Function ToString() As String
-            Dim NOMBRE As String = Categoria.Nombre
-            Return NOMBRE & "{" & Min & "," & Max & "}"
+            Return Categoria.Nombre & "{" & Min & "," & Max & "}"
         End Function
     End Class
 End Class

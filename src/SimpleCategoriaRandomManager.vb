@@ -1,6 +1,6 @@
 ''' <summary>
 ''' Clase SimpleCategoriaRandomManager
-''' Implementa una gesti'on de selecci'on aleatoria de categorías simple.
+''' Implementa una gestión de selección aleatoria de categorías simple.
 ''' </summary>
 Public Class SimpleCategoriaRandomManager
     Implements ICategoriaRandomManager

@@ -19,42 +19,42 @@ Public Class SimpleRandomManager
     Public Function ObtenerAleatorio(ByVal provider As IProvider, ByVal categoria As Integer, ByVal pagina As Integer, ByVal cantFondos As Integer, ByVal unicaPagina As Boolean, ByVal masNuevosPrimero As Boolean) As Integer Implements IRandomManager.ObtenerAleatorio
         Dim key As String = provider.GetNombre & "_" & categoria & "_" & pagina
         Dim candidatos As List(Of Integer)
-        Dim eligido As Integer
+        Dim elegido As Integer
         Dim resultado As Integer
         If DiccionarioAleatorios.ContainsKey(key) Then
-            Dim arrTmp As Integer() = DiccionarioAleatorios(key)
+            Dim contadores As Integer() = DiccionarioAleatorios(key)
             ' A different length means the page now holds a different number of wallpapers. Old
             ' counters no longer line up, so they are discarded.
-            If arrTmp.Count = cantFondos Then
+            If contadores.Count = cantFondos Then
                 'Encontramos el array existente, buscamos todos los que tienen el minimo
-                Dim minimo As Integer = Me.ObtenerMinimo(arrTmp)
+                Dim minimo As Integer = Me.ObtenerMinimo(contadores)
 
                 'Crear lista de numeros con el minimo
-                candidatos = Me.ObtenerListaMinimos(arrTmp, minimo)
+                candidatos = Me.ObtenerListaMinimos(contadores, minimo)
             Else
                 'Como es esta paginada, recreamos el array
-                arrTmp = New Integer((cantFondos - 1)) {}
+                contadores = New Integer((cantFondos - 1)) {}
                 ' A fresh all-zero array makes every index a candidate.
-                candidatos = Me.ObtenerListaMinimos(arrTmp, 0)
+                candidatos = Me.ObtenerListaMinimos(contadores, 0)
 
                 'Eliminar el anterior
                 DiccionarioAleatorios.Remove(key)
                 'Guardar el creado
-                DiccionarioAleatorios.Add(key, arrTmp)
+                DiccionarioAleatorios.Add(key, contadores)
             End If
         Else
             'Crear el elemento para la imagen
-            Dim arrTmp As Integer() = New Integer((cantFondos - 1)) {}
-            candidatos = Me.ObtenerListaMinimos(arrTmp, 0)
+            Dim contadores As Integer() = New Integer((cantFondos - 1)) {}
+            candidatos = Me.ObtenerListaMinimos(contadores, 0)
 
             'Guardar el elemento creado
-            DiccionarioAleatorios.Add(key, arrTmp)
+            DiccionarioAleatorios.Add(key, contadores)
         End If
 
 
         'Elegir el elemento de la lista de minimos al azar
-        eligido = (New System.Random()).Next(candidatos.Count)
-        resultado = candidatos(eligido)
+        elegido = (New System.Random()).Next(candidatos.Count)
+        resultado = candidatos(elegido)
 
         'Incrementamos en uno el valor de la imagen
         DiccionarioAleatorios(key)(resultado) += 1

@@ -30,22 +30,22 @@ Public Class WallpaperStockProvider
 
     Public Overrides Function GetFondoAleatorio(categoria As CategoriaProvider) As CambioFondoResult
         Dim result As New CambioFondoResult()
-        Dim urlFondo As Resolucion = Nothing
+        Dim mejorResolucion As Resolucion = Nothing
         Dim intento As Integer = 0
 
         Dim fondo As Wallpaper = Nothing
         ' The loop stops at the first usable resolution or after CONFIG.ReintentosFondo attempts.
         ' Each attempt picks a new page and image.
-        Do While urlFondo Is Nothing And intento < CONFIG.ReintentosFondo
+        Do While mejorResolucion Is Nothing And intento < CONFIG.ReintentosFondo
             Dim categoriaUrl = URL + "/" + categoria.URL
             Dim urlPagina = ObtenerUrlFondo(categoria, categoriaUrl)
             Dim resoluciones = ObtenerResoluciones(urlPagina)
-            urlFondo = ObtenerMejorResolucion(resoluciones)
+            mejorResolucion = ObtenerMejorResolucion(resoluciones)
             intento += 1
         Loop
 
-        If Not urlFondo Is Nothing Then
-            fondo = New Wallpaper(Me, categoria.Categoria, Nothing, urlFondo.Url, urlFondo.Alto, urlFondo.Ancho)
+        If Not mejorResolucion Is Nothing Then
+            fondo = New Wallpaper(Me, categoria.Categoria, Nothing, mejorResolucion.Url, mejorResolucion.Alto, mejorResolucion.Ancho)
             If EstaEnListaNegra(fondo) Then
                 ' A blacklisted image restarts the whole search, with a fresh retry counter, for
                 ' each hit.
@@ -75,56 +75,56 @@ Public Class WallpaperStockProvider
         Dim doc = GetDocumentFromCacheOrUrl($"{GetNombre()}_{categoria.Id}.json", categoriaUrl)
         Dim isUnicaPagina As Boolean = False
         Dim urlAux As String = Nothing
-        Dim numerosPaginasNodes = GetByClass(doc.DocumentNode, "image")
+        Dim nodosImagen = GetByClass(doc.DocumentNode, "image")
         ' With no "image" nodes the category page is taken as a list of sub-pages under "open".
         ' One sub-page is picked at random and paged instead of the category.
-        If numerosPaginasNodes Is Nothing OrElse numerosPaginasNodes.Count = 0 Then
+        If nodosImagen Is Nothing OrElse nodosImagen.Count = 0 Then
             Dim open = GetByClass(doc.DocumentNode, "open")
             If (Not open Is Nothing And open.Count > 0) Then
-                Dim fondos = open(0).Descendants("a")
-                Dim index = r.Next(0, fondos.Count)
-                urlAux = URL + fondos(index).Attributes("href").Value
+                Dim subpaginas = open(0).Descendants("a")
+                Dim index = r.Next(0, subpaginas.Count)
+                urlAux = URL + subpaginas(index).Attributes("href").Value
                 doc = GetDocumentByUrl(urlAux)
                 isUnicaPagina = True
             End If
         End If
 
         Dim numerosPaginas = GetByClass(doc.DocumentNode, "pagination")
-        Dim ultimaPagina As IEnumerable(Of HtmlAgilityPack.HtmlNode)
+        Dim enlacesPaginacion As IEnumerable(Of HtmlAgilityPack.HtmlNode)
         If numerosPaginas.Count > 0 Then
-            ultimaPagina = numerosPaginas.Last.Descendants("a")
+            enlacesPaginacion = numerosPaginas.Last.Descendants("a")
         Else
-            ultimaPagina = Nothing
+            enlacesPaginacion = Nothing
         End If
 
 
-        Dim valor As Integer
-        If numerosPaginas.Count = 0 OrElse ultimaPagina Is Nothing OrElse ultimaPagina.Count < 2 Then
-            valor = 1 ' En el caso que solo sea 1 página de momento devolvamos 1
+        Dim paginaElegida As Integer
+        If numerosPaginas.Count = 0 OrElse enlacesPaginacion Is Nothing OrElse enlacesPaginacion.Count < 2 Then
+            paginaElegida = 1 ' En el caso que solo sea 1 página de momento devolvamos 1
             ' The category's image count is only recorded for the category page itself, not for a
             ' sub-page picked at random.
             If Not isUnicaPagina Then RANDOM_CATEGORIA_STRATEGY.ActualizarValoresProveedor(categoria, CANTIDAD_POR_PAGINA)
         Else
             ' The second-to-last link in the pagination block is read as the page count. Its text
             ' is converted to Integer implicitly, so non-numeric text throws here.
-            Dim paginas As Integer = ultimaPagina(ultimaPagina.Count - 2).InnerText
+            Dim paginas As Integer = enlacesPaginacion(enlacesPaginacion.Count - 2).InnerText
             ' The image count is estimated as images per page times pages, e.g. 10 × 25 pages =
             ' 250.
             If Not isUnicaPagina Then RANDOM_CATEGORIA_STRATEGY.ActualizarValoresProveedor(categoria, CANTIDAD_POR_PAGINA * paginas)
-            valor = RANDOM_STRATEGY.ObtenerPagina(categoria.Provider, categoria.Id, paginas, True)
+            paginaElegida = RANDOM_STRATEGY.ObtenerPagina(categoria.Provider, categoria.Id, paginas, True)
         End If
 
         If isUnicaPagina Then
             ' Every underscore gets the page marker, e.g. "nature-wallpapers_1.html" with page 3
             ' becomes "nature-wallpapers_p3_1.html". A path with more underscores is altered at
             ' each one.
-            doc = GetDocumentByUrl(urlAux.Replace("_", $"_p{valor}_"))
+            doc = GetDocumentByUrl(urlAux.Replace("_", $"_p{paginaElegida}_"))
         Else
-            doc = GetDocumentFromCacheOrUrl($"{GetNombre()}_{categoria.Id}_{valor}.json", categoriaUrl.Replace("_", $"_p{valor}_"))
+            doc = GetDocumentFromCacheOrUrl($"{GetNombre()}_{categoria.Id}_{paginaElegida}.json", categoriaUrl.Replace("_", $"_p{paginaElegida}_"))
         End If
-        Dim fondos_ As IEnumerable(Of HtmlAgilityPack.HtmlNode) = GetByClass(doc.DocumentNode, "image")
-        Dim numeroFondo = RANDOM_STRATEGY.ObtenerAleatorio(Me, categoria.Id, valor, fondos_.Count, False, True)
-        Dim links = fondos_(numeroFondo).Descendants("a")
+        Dim fondos As IEnumerable(Of HtmlAgilityPack.HtmlNode) = GetByClass(doc.DocumentNode, "image")
+        Dim numeroFondo = RANDOM_STRATEGY.ObtenerAleatorio(Me, categoria.Id, paginaElegida, fondos.Count, False, True)
+        Dim links = fondos(numeroFondo).Descendants("a")
         ' The first link inside the chosen image node is the detail page. Its href is relative and
         ' is prefixed with URL when loaded.
         Return links(0).Attributes("href").Value()
@@ -136,16 +136,16 @@ Public Class WallpaperStockProvider
         Dim doc = GetDocumentByUrl(URL + fondoUrl)
         ' The detail page must have a "resolutions" element, or indexing (0) fails.
         Dim resoluciones_links = GetByClass(doc.DocumentNode, "resolutions")(0).Descendants("a")
-        For Each e In resoluciones_links
+        For Each enlace In resoluciones_links
             Dim regex As New Text.RegularExpressions.Regex("[0-9]*x[0-9]*")
-            Dim href As String = e.Attributes("href").Value
-            Dim resolucions As Text.RegularExpressions.MatchCollection = regex.Matches(href)
+            Dim href As String = enlace.Attributes("href").Value
+            Dim coincidencias As Text.RegularExpressions.MatchCollection = regex.Matches(href)
             ' Only the last "WxH" match in the href is used, so the size must be the final such
             ' pattern, e.g. "1920x1080" gives Ancho 1920 and Alto 1080.
-            Dim resolucion_ = resolucions(resolucions.Count - 1)
+            Dim coincidencia = coincidencias(coincidencias.Count - 1)
             Dim resolucion As New Resolucion
-            resolucion.Ancho = resolucion_.Value.Split("x")(0)
-            resolucion.Alto = resolucion_.Value.Split("x")(1)
+            resolucion.Ancho = coincidencia.Value.Split("x")(0)
+            resolucion.Alto = coincidencia.Value.Split("x")(1)
             resolucion.Url = href.Replace("_wallpapers", "-wallpapers").Replace(".html", ".jpg")
             ' Limpiamos la url para poder volver a tener las url en bruto y que después 
             ' se pueda formatear al formato deseado
