@@ -49,8 +49,7 @@ Public Class EncuestaPage
             ListaRadios = New List(Of RadioButton)
             ' Fetches off the UI thread. Until it finishes, ListaRadios is empty, so voting sends
             ' nothing.
-            Dim ThreadReintentar = New Thread(AddressOf ObtenerEncuesta)
-            ThreadReintentar.Start()
+            Call New Thread(AddressOf ObtenerEncuesta).Start()
         End If
     End Sub
 

@@ -16,9 +16,9 @@ Public Class HttpServiceManager
 
     Private Cambiando As Boolean = False
 
-    Sub StartUp(P As Integer)
-        If P <> Nothing Then
-            Port = P
+    Sub StartUp(puerto As Integer)
+        If puerto <> Nothing Then
+            Port = puerto
         End If
         WallpaperManager.AgregarHandler(Me)
         Dim T As New Threading.Thread(AddressOf Listen)
@@ -67,11 +67,11 @@ Public Class HttpServiceManager
             ElseIf request.AbsRequestUri.AbsolutePath = "/listas" Then
                 Salida = "{""listas"":" & GetJson(String.Join(",", MIS_LISTAS.Select(Function(L) L.Nombre))) & "}"
             ElseIf request.AbsRequestUri.AbsolutePath = "/agregar-a-lista" Then
-                Dim nombreLista As String = New IO.StreamReader(request.InputStream).ReadToEnd
-                nombreLista = nombreLista.Replace("data=", "")
+                Dim cuerpo As String = New IO.StreamReader(request.InputStream).ReadToEnd
+                cuerpo = cuerpo.Replace("data=", "")
                 Try
-                    Dim obtenerAtributo As Dictionary(Of String, String) = JsonSerializer.Deserialize(Of Dictionary(Of String, String))(nombreLista, JSON_OPTIONS)
-                    Dim L As MiLista = ObtenerListaPorNombre(obtenerAtributo("lista"))
+                    Dim atributos As Dictionary(Of String, String) = JsonSerializer.Deserialize(Of Dictionary(Of String, String))(cuerpo, JSON_OPTIONS)
+                    Dim L As MiLista = ObtenerListaPorNombre(atributos("lista"))
                     WallpaperManager.AgregarActualAMiLista(L)
                     Salida = "{""estado"":""OK""}"
                 Catch ex As Exception

@@ -68,7 +68,7 @@ Module MeGustanManager
             t.operacion = "THUMB"
             t.md5 = PedidoElem.md5
             t.data = HttpUtility.UrlEncode(CrearThumbnailBase64(PedidoElem))
-            Dim RESPUESTA As String = DoPost(Of String, ThumbData)(t, ME_GUSTA_URL)
+            DoPost(Of String, ThumbData)(t, ME_GUSTA_URL)
         Catch ex As Exception
 
         End Try

@@ -9,11 +9,10 @@ Public Class SyncManager
         AddHandler Timer.Tick, AddressOf OnTick
         Timer.Interval = TimeSpan.FromMinutes(1)
         Try
-            Dim syncId As Integer = ObtenerInfoRemoteSync()
-            Dim foraneSyncId As Int32 = syncId
+            Dim syncIdRemoto As Integer = ObtenerInfoRemoteSync()
             ' A newer remote copy blocks normal startup until the user chooses to download or
             ' overwrite. The timer is not started on this path.
-            If foraneSyncId > CONFIG.SyncId Then
+            If syncIdRemoto > CONFIG.SyncId Then
                 MainWindow.Instance.Hide()
                 Dim w As New SyncWindow
                 w.InitializeComponent()
@@ -21,7 +20,7 @@ Public Class SyncManager
             Else
                 ' A remote value of -1 (no record) is below any local id of zero or more, so local
                 ' data is pushed at once. Equal ids push nothing.
-                MustSync = CONFIG.SyncId > foraneSyncId
+                MustSync = CONFIG.SyncId > syncIdRemoto
                 If MustSync Then
                     ' OnTick pushes at once, and that push starts the timer when it finishes.
                     OnTick(Nothing, Nothing)

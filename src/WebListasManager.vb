@@ -92,8 +92,6 @@ Public Class WebListasManager
             .Usuario = Funciones.CONFIG.Usuario,
             .Categorias = ObtenerCategorias(lista)
             }
-            Dim JSON As String = Funciones.GetJson(LW)
-            Dim D() As Byte = System.Text.Encoding.UTF8.GetBytes("data=" & System.Net.WebUtility.UrlEncode(JSON))
 
             FuncionesHttp.DoPost(Of String, ListaWeb)(LW, UrlsManager.LISTAS_URL & "?op=LISTA")
 
@@ -108,14 +106,14 @@ Public Class WebListasManager
     ''' distinct, sorted and joined, so Gatos, Arte, Gatos gives "Arte, Gatos".
     ''' </summary>
     Private Shared Function ObtenerCategorias(lista As MiLista) As String
-        Dim RES As List(Of String) = lista.Fondos.Select(Function(C) As String
-                                                             If C.Categoria.Oculta Then
-                                                                 Dim CAT_O As Categoria = Funciones.ObtenerCategoriaPadre(C.Categoria)
-                                                                 If CAT_O IsNot Nothing Then
-                                                                     Return CAT_O.Nombre
+        Dim RES As List(Of String) = lista.Fondos.Select(Function(F) As String
+                                                             If F.Categoria.Oculta Then
+                                                                 Dim CAT_PADRE As Categoria = Funciones.ObtenerCategoriaPadre(F.Categoria)
+                                                                 If CAT_PADRE IsNot Nothing Then
+                                                                     Return CAT_PADRE.Nombre
                                                                  End If
                                                              End If
-                                                             Return C.Categoria.Nombre
+                                                             Return F.Categoria.Nombre
                                                          End Function).Distinct.ToList
         RES.Sort()
         Return String.Join(", ", RES)
