@@ -56,11 +56,11 @@ Public Class Categoria
     Public Sub New(ByVal id As Integer, ByVal Nombre As String, ByVal hijas() As Categoria, ByVal Oculta As Boolean)
         Me.New(id, Nombre, hijas, Oculta, Nothing, False, False)
     End Sub
-    Public Sub New(ByVal id As Integer, ByVal Nombre As String, ByVal CategoriaOculta As Categoria, ByVal Oculta As Boolean, ByVal SuperOculta As Boolean)
-        Me.New(id, Nombre, New Categoria() {}, Oculta, CategoriaOculta, SuperOculta, False)
+    Public Sub New(ByVal id As Integer, ByVal Nombre As String, ByVal CategoriaSuperOculta As Categoria, ByVal Oculta As Boolean, ByVal SuperOculta As Boolean)
+        Me.New(id, Nombre, New Categoria() {}, Oculta, CategoriaSuperOculta, SuperOculta, False)
     End Sub
-    Public Sub New(ByVal id As Integer, ByVal Nombre As String, ByVal CategoriaOculta As Categoria, ByVal Oculta As Boolean, ByVal SuperOculta As Boolean, ByVal UsarSoloCuandoLaUnicaElegidaEsMadre As Boolean)
-        Me.New(id, Nombre, New Categoria() {}, Oculta, CategoriaOculta, SuperOculta, UsarSoloCuandoLaUnicaElegidaEsMadre)
+    Public Sub New(ByVal id As Integer, ByVal Nombre As String, ByVal CategoriaSuperOculta As Categoria, ByVal Oculta As Boolean, ByVal SuperOculta As Boolean, ByVal UsarSoloCuandoLaUnicaElegidaEsMadre As Boolean)
+        Me.New(id, Nombre, New Categoria() {}, Oculta, CategoriaSuperOculta, SuperOculta, UsarSoloCuandoLaUnicaElegidaEsMadre)
     End Sub
     ''' <summary>
     ''' Every other constructor ends here. Each child gets Madre set to this category, and the array

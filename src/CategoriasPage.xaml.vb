@@ -177,7 +177,7 @@ Public Class CategoriasPage : Implements CategoriaSeleccionadaListener, IThemeCh
         GrillaMisListas.Visibility = Visibility.Visible
     End Sub
 
-    Private Sub btnAyuda_Loaded(sender As Object, e As RoutedEventArgs) Handles btnAyuda.InnerButtonClick
+    Private Sub btnAyuda_Click(sender As Object, e As RoutedEventArgs) Handles btnAyuda.InnerButtonClick
         Funciones.ShowHelp(Languages.Language.categorias_title, Languages.Language.categorias_ayuda)
     End Sub
 

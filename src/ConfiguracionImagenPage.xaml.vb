@@ -74,7 +74,7 @@ Public Class ConfiguracionImagenPage
 
         For Each item In comboAjustes.Items
             ' Matched by Id instead of by reference to the stored setting.
-            If item.id = CONFIG.AjustePantalla.Id Then
+            If item.Id = CONFIG.AjustePantalla.Id Then
                 comboAjustes.SelectedItem = item
                 Exit For
             End If

@@ -31,7 +31,6 @@ Public Class HashManager
     ''' </summary>
     Public Shared Function GetStringMD5(cadena As String) As String
         Dim hasher As MD5 = MD5.Create()
-        Dim hash As String = PrintByteArray(hasher.ComputeHash(Encoding.UTF8.GetBytes(cadena)))
-        Return hash
+        Return PrintByteArray(hasher.ComputeHash(Encoding.UTF8.GetBytes(cadena)))
     End Function
 End Class

@@ -10,7 +10,7 @@ Public Class ProveedoresPage
 
     End Sub
 
-    Private Sub ConfiguracionGeneralPage_IsVisibleChanged(sender As Object, e As DependencyPropertyChangedEventArgs) Handles Me.IsVisibleChanged
+    Private Sub ProveedoresPage_IsVisibleChanged(sender As Object, e As DependencyPropertyChangedEventArgs) Handles Me.IsVisibleChanged
 
         ' Rebuilds on every show, so unsaved ticks are discarded and category changes appear.
         If e.NewValue = True Then
@@ -54,7 +54,7 @@ Public Class ProveedoresPage
     Private Sub btnGuardar_Click(sender As Object, e As RoutedEventArgs) Handles btnGuardar.InnerButtonClick
 
         Dim proveedores As New List(Of String)
-        Dim chk As New System.Windows.Controls.CheckBox
+        Dim chk As System.Windows.Controls.CheckBox
 
         ' Each item is a CheckBox, since CargarProveedores adds nothing else.
         For Each chk In listProveedores.Items

@@ -21,7 +21,7 @@ Friend Module ScreenManager
     End Function
 
     <DllImport("user32.dll", CharSet:=CharSet.Auto, SetLastError:=True)>
-    Private Function GetWindowRect(ByVal hwnd As Integer, ByRef [out] As RECT) As Integer
+    Private Function GetWindowRect(ByVal hwnd As Integer, ByRef lpRect As RECT) As Integer
     End Function
 
     ''' <summary>

@@ -45,12 +45,12 @@ Public Class ThemeManager
     ''' </summary>
     Public Sub CheckTheme()
         If CONFIG.Tema = TemaEnum.Sistema.Id Then
-            Dim en As Integer = SystemTheme.GetTheme
+            Dim modoSistema As Integer = SystemTheme.GetTheme
             ' Unknown is treated as dark, matching EnableSystem. If the two rules differed, each
             ' would keep undoing the other.
-            If (en = SystemThemeMode.Dark Or en = SystemThemeMode.Unknown) And IsLightEnabled() Then
+            If (modoSistema = SystemThemeMode.Dark Or modoSistema = SystemThemeMode.Unknown) And IsLightEnabled() Then
                 EnableDark()
-            ElseIf en = SystemThemeMode.Light And IsDarkEnabled() Then
+            ElseIf modoSistema = SystemThemeMode.Light And IsDarkEnabled() Then
                 EnableLight()
             End If
         End If
@@ -100,9 +100,9 @@ Public Class ThemeManager
     End Sub
 
     Public Sub EnableSystem(Optional ByVal CallListeners As Boolean = True)
-        Dim en As Integer = SystemTheme.GetTheme
+        Dim modoSistema As Integer = SystemTheme.GetTheme
         ' Unknown falls back to dark. Keep this rule in step with CheckTheme.
-        If en = SystemThemeMode.Dark Or en = SystemThemeMode.Unknown Then
+        If modoSistema = SystemThemeMode.Dark Or modoSistema = SystemThemeMode.Unknown Then
             EnableDark(CallListeners)
         Else
             EnableLight(CallListeners)

@@ -8,9 +8,9 @@ Public Module XmlExportImport
 
     Public Sub XmlExportToFile(Of T)(dc As T, OutPutFilename As String)
         ' File.Create overwrites any existing file at this path.
-        Using strmToSearilize As FileStream = File.Create(OutPutFilename)
+        Using strmToSerialize As FileStream = File.Create(OutPutFilename)
             Dim xs As XmlSerializer = New XmlSerializer(GetType(T))
-            xs.Serialize(strmToSearilize, dc)
+            xs.Serialize(strmToSerialize, dc)
         End Using
     End Sub
 
@@ -36,9 +36,7 @@ Public Module XmlExportImport
     End Sub
 
     Public Function JsonImportFromFile(Of T)(InputFilename As String) As T
-        Dim ReturnVariable As T
-        ReturnVariable = JsonSerializer.Deserialize(Of T)(File.ReadAllText(InputFilename))
-        Return ReturnVariable
+        Return JsonSerializer.Deserialize(Of T)(File.ReadAllText(InputFilename))
     End Function
 End Module
 End Namespace
